@@ -1,0 +1,5 @@
+Partial Public Class frmMAIN
+    Inherits System.Windows.Forms.Form
+
+
+End Class
