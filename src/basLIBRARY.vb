@@ -4,14 +4,14 @@ Module basLIBRARY
     '-- this function sets up the api call to write to the ini file
     Private Declare Unicode Function WritePrivateProfileString Lib "kernel32" _
         Alias "WritePrivateProfileStringW" _
-        (ByVal lpApplicationName As String, ByVal lpKeyName As String, _
-        ByVal lpString As String, ByVal lpFileName As String) As Int32
+        (<MarshalAs(UnmanagedType.LPTStr)> ByVal lpApplicationName As String, <MarshalAs(UnmanagedType.LPTStr)> ByVal lpKeyName As String, _
+        <MarshalAs(UnmanagedType.LPTStr)> ByVal lpString As String, <MarshalAs(UnmanagedType.LPTStr)> ByVal lpFileName As String) As Int32
     '-- this function sets up the api call to read from the ini file
     Private Declare Unicode Function GetPrivateProfileString Lib "kernel32" _
         Alias "GetPrivateProfileStringW" _
-        (ByVal lpApplicationName As String, ByVal lpKeyName As String, _
-        ByVal lpDefault As String, ByVal lpReturnedString As String, _
-        ByVal nSize As Int32, ByVal lpFileName As String) As Int32
+        (<MarshalAs(UnmanagedType.LPTStr)> ByVal lpApplicationName As String, <MarshalAs(UnmanagedType.LPTStr)> ByVal lpKeyName As String, _
+        <MarshalAs(UnmanagedType.LPTStr)> ByVal lpDefault As String, ByVal lpReturnedString As String, _
+        ByVal nSize As Int32, <MarshalAs(UnmanagedType.LPTStr)> ByVal lpFileName As String) As Int32
 
     Function INIRead(ByVal INIPath As String, ByVal SectionName As String, _
                    ByVal KeyName As String, ByVal DefaultValue As String) As String

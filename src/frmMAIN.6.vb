@@ -51,7 +51,7 @@ Partial Public Class frmMAIN
         u = True
         ' Customer fields are locked when a linked pro shop database is set and sync is "ONEWAY";
         ' both load paths below disable them again later anyway.
-        If Not g_akmproshop_db.Trim() = "" And g_akm_sync = "ONEWAY" Then
+        If Not g_akmproshop_db.Trim() = "" And g_renvirel_sync = "ONEWAY" Then
             u = False
         End If
         ENABLE_CUST_FIELDS(u)

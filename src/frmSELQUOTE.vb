@@ -112,11 +112,11 @@ Public Class frmSELQUOTE
         total = 0
         ' Lets pending paint and input messages run before the query blocks the UI thread.
         System.Windows.Forms.Application.DoEvents()
-        sdate = DateAdd(DateInterval.Day, 0, DateTimePicker1.Text)
+        sdate = DateAdd(DateInterval.Day, 0, DateTimePicker1.Value)
         ' The end bound is one day past the second picker and compared with <, so quotes from any
         ' time on the last day are included: a range ending on day D keeps every ORDER_DATE before
         ' the start of D+1.
-        edate = DateAdd(DateInterval.Day, 1, DateTimePicker2.Text)
+        edate = DateAdd(DateInterval.Day, 1, DateTimePicker2.Value)
         If demoversion Then
             sql = "SELECT TOP 10 A.QUOTE_NO, A.ORDER_DATE, A.CUSTOMER_ID, A.CUST_LASTNAME, A.CUST_FIRSTNAME, "
         Else

@@ -1,0 +1,258 @@
+-- POSDATA.sql: the program's empty database, POSDATA.NEW, for SQLite.
+-- The build runs: sqlite3 POSDATA.NEW < POSDATA.sql
+-- MAIN copies POSDATA.NEW to the FILENAME of POSPRO.INI on the first start.
+--
+-- Type names (Mono.Data.Sqlite maps them to .NET types):
+--   LONG      ids and counts              Int64    (keys: LONG PRIMARY KEY, never auto-numbered;
+--                                                    the code sets every id itself, MAX+1)
+--   TEXT      text and memo               String   (COLLATE NOCASE: = and ORDER BY ignore case)
+--   CURRENCY  money                       Decimal
+--   DOUBLE    rates                       Double
+--   DATETIME  dates                       DateTime
+--   YESNO     Yes/No                      Boolean
+-- A column that occurs in several tables has the same type in each.
+-- Columns are nullable unless the code needs a value; '' stays ''.
+
+-- Settings: exactly one row; TABLE_LOCK is the cooperative lock of FLOCK/UNLOCK.
+CREATE TABLE POS_SETTINGS (
+    TABLE_ID            LONG PRIMARY KEY,
+    TAXRATE             DOUBLE NOT NULL DEFAULT 0,
+    EVENTCODE           TEXT COLLATE NOCASE DEFAULT 'POS',
+    SALE_LEGAL_MEMO     TEXT COLLATE NOCASE,
+    SALE_LEGAL_CATEGORY TEXT COLLATE NOCASE,
+    DELIVERY_FEE        CURRENCY NOT NULL DEFAULT 0,
+    DELIVERY_CATEGORY   TEXT COLLATE NOCASE,
+    TRIP_FEE            CURRENCY NOT NULL DEFAULT 0,
+    SERVICE_FEE         CURRENCY NOT NULL DEFAULT 0,
+    SETTINGS            TEXT COLLATE NOCASE,
+    TABLE_LOCK          TEXT COLLATE NOCASE DEFAULT '',
+    ADDRESS1            TEXT COLLATE NOCASE,
+    ADDRESS2            TEXT COLLATE NOCASE,
+    CITY                TEXT COLLATE NOCASE,
+    STATE               TEXT COLLATE NOCASE,
+    ZIP                 TEXT COLLATE NOCASE,
+    PHONE               TEXT COLLATE NOCASE,
+    FAX                 TEXT COLLATE NOCASE,
+    COMPANYLOGO         TEXT COLLATE NOCASE,
+    NOLOGO              TEXT COLLATE NOCASE
+);
+
+-- Users: USERID and USERPASS are stored upper-case; ACCESSPRIV holds the letters R, D, P, I.
+CREATE TABLE POS_USERS (
+    TABLE_ID            LONG PRIMARY KEY,
+    USERID              TEXT COLLATE NOCASE NOT NULL,
+    USERNAME            TEXT COLLATE NOCASE NOT NULL,
+    USERPASS            TEXT COLLATE NOCASE,
+    ACCESSPRIV          TEXT COLLATE NOCASE,
+    ISDELETED           TEXT COLLATE NOCASE DEFAULT 'N',
+    DATETIMESTAMP       DATETIME
+);
+
+-- Customers: CUSTOMER_ID equals TABLE_ID once saved (-1 while SAVE_ORDER's placeholder row
+-- exists), so it is not unique.
+CREATE TABLE POS_CUSTOMERS (
+    TABLE_ID            LONG PRIMARY KEY,
+    CUSTOMER_ID         LONG,
+    CUST_LASTNAME       TEXT COLLATE NOCASE,
+    CUST_FIRSTNAME      TEXT COLLATE NOCASE,
+    CUST_ADDRESS        TEXT COLLATE NOCASE,
+    CUST_CITY           TEXT COLLATE NOCASE,
+    CUST_STATE          TEXT COLLATE NOCASE,
+    CUST_ZIP            TEXT COLLATE NOCASE,
+    CUST_PHONE          TEXT COLLATE NOCASE,
+    CUST_EMAIL          TEXT COLLATE NOCASE,
+    CUST_DISCOUNT       TEXT COLLATE NOCASE DEFAULT 'N',
+    AFFILIATE_ID        TEXT COLLATE NOCASE,
+    AFFILIATE_NAME      TEXT COLLATE NOCASE,
+    PAY_TYPE            TEXT COLLATE NOCASE,
+    PAY_TYPE2           TEXT COLLATE NOCASE,
+    PAY_TYPE_DETAILS    TEXT COLLATE NOCASE,
+    EXP_DATE            TEXT COLLATE NOCASE,
+    TAX_EXEMPT          TEXT COLLATE NOCASE,
+    TAX_EXEMPT_NO       TEXT COLLATE NOCASE,
+    AKMPROSHOP_ID       LONG DEFAULT -1
+);
+
+-- Sale headers: ORDER_NO equals TABLE_ID once saved (-1 for SAVE_ORDER's placeholder row,
+-- which sets only TABLE_ID, AFFILIATE_NAME and ORDER_NO, so the rest is nullable or has a
+-- default). ORDER_STATUS is '' for a sale and 'V' for a void. No UPC_SCAN column here.
+CREATE TABLE POS_ORDERS (
+    TABLE_ID            LONG PRIMARY KEY,
+    ORDER_NO            LONG NOT NULL,
+    ORDER_NO_STAMP      TEXT COLLATE NOCASE,
+    CUSTOMER_ID         LONG,
+    ORDER_DATE          DATETIME,
+    CUST_DISCOUNT       TEXT COLLATE NOCASE DEFAULT 'N',
+    ORDER_STATUS        TEXT COLLATE NOCASE,
+    SOURCE_ID           LONG,
+    STORE_CODE          TEXT COLLATE NOCASE,
+    AFFILIATE_ID        TEXT COLLATE NOCASE,
+    AFFILIATE_NAME      TEXT COLLATE NOCASE,
+    GIFT_CERT_NO        TEXT COLLATE NOCASE,
+    GIFT_CERT_AMT       CURRENCY NOT NULL DEFAULT 0,
+    SHIPPING_FEE        CURRENCY NOT NULL DEFAULT 0,
+    SUBTOTAL            CURRENCY NOT NULL DEFAULT 0,
+    SHIPPING            CURRENCY NOT NULL DEFAULT 0,
+    TAX                 CURRENCY NOT NULL DEFAULT 0,
+    TAX_RATE            DOUBLE,
+    DISCOUNT            CURRENCY NOT NULL DEFAULT 0,
+    DISCOUNT_RATE       DOUBLE NOT NULL DEFAULT 0,
+    TOTAL               CURRENCY NOT NULL DEFAULT 0,
+    TOTAL_DUE           CURRENCY,
+    PAY_TYPE            TEXT COLLATE NOCASE,
+    PAY_TYPE2           TEXT COLLATE NOCASE,
+    PAY_TYPE_DETAILS    TEXT COLLATE NOCASE,
+    EXP_DATE            TEXT COLLATE NOCASE,
+    TAX_EXEMPT          TEXT COLLATE NOCASE,
+    TAX_EXEMPT_NO       TEXT COLLATE NOCASE,
+    TAX_EXEMPT_SERVICE  TEXT COLLATE NOCASE,
+    TAX_EXEMPT_MISC     TEXT COLLATE NOCASE,
+    DELIVERY_CATEGORY   TEXT COLLATE NOCASE,
+    PAID_IN_FULL        TEXT COLLATE NOCASE
+);
+
+-- Sale lines (the Cart). UPC_SCAN holds a product's INVCTL or a keyword such as SERVICE,
+-- CREDIT, PACK, BASKET, DEPOSIT, MISC..MISC7 or GIFTCARD. DISC_RATE is a percentage.
+CREATE TABLE POS_ORDERS_DETAIL (
+    TABLE_ID              LONG PRIMARY KEY,
+    ORDER_NO              LONG NOT NULL,
+    ORDER_NO_STAMP        TEXT COLLATE NOCASE,
+    PTYPE                 TEXT COLLATE NOCASE NOT NULL,
+    UPC_SCAN              TEXT COLLATE NOCASE NOT NULL,
+    CATEGORY              TEXT COLLATE NOCASE,
+    SKU                   TEXT COLLATE NOCASE,
+    ISBN                  TEXT COLLATE NOCASE,
+    DESCRIPTION           TEXT COLLATE NOCASE,
+    COST                  CURRENCY NOT NULL DEFAULT 0,
+    DISC_RATE             CURRENCY NOT NULL DEFAULT 0,
+    RET_PRICE             CURRENCY NOT NULL DEFAULT 0,
+    PRICE                 CURRENCY NOT NULL DEFAULT 0,
+    QTY                   LONG NOT NULL DEFAULT 0,
+    TOTAL_PRICE           CURRENCY NOT NULL DEFAULT 0,
+    RET_TOTAL_PRICE       CURRENCY NOT NULL DEFAULT 0,
+    TROUBLE_TICKET_DET_ID LONG NOT NULL DEFAULT -1,
+    UPLOAD_STATUS         TEXT COLLATE NOCASE
+);
+
+-- Inventory. INVCTL is the scan code; products are soft-deleted (ISDELETED 'Y'), so codes are
+-- not unique. DISCRATE is a percentage. No UPC_SCAN column here.
+CREATE TABLE POS_PRODUCTS (
+    TABLE_ID            LONG PRIMARY KEY,
+    PTYPE               TEXT COLLATE NOCASE,
+    CATEGORY            TEXT COLLATE NOCASE,
+    SKU                 TEXT COLLATE NOCASE,
+    INVCTL              TEXT COLLATE NOCASE NOT NULL,
+    TITLE               TEXT COLLATE NOCASE,
+    AUTHOR              TEXT COLLATE NOCASE,
+    RETAIL              CURRENCY NOT NULL DEFAULT 0,
+    PRICE               CURRENCY NOT NULL DEFAULT 0,
+    COST                CURRENCY NOT NULL DEFAULT 0,
+    DISCRATE            CURRENCY NOT NULL DEFAULT 0,
+    IN_STOCK            LONG DEFAULT 0,
+    REORDER_LEVEL       LONG NOT NULL DEFAULT 0,
+    REMAINING           LONG DEFAULT 0,
+    SOLD                LONG DEFAULT 0,
+    ISBN                TEXT COLLATE NOCASE,
+    SHIPPING_ADD        CURRENCY DEFAULT 0,
+    QUANTITYONORDER     LONG DEFAULT 0,
+    QUANTITYONBACKORDER LONG DEFAULT 0,
+    WEIGHT              TEXT COLLATE NOCASE DEFAULT '',
+    REVIEWS             TEXT COLLATE NOCASE DEFAULT '',
+    SAVINGS             CURRENCY DEFAULT 0,
+    AVAILABILITY        TEXT COLLATE NOCASE DEFAULT '',
+    DIMENSIONS          TEXT COLLATE NOCASE DEFAULT '',
+    RATING              TEXT COLLATE NOCASE DEFAULT '',
+    TOPIC               TEXT COLLATE NOCASE DEFAULT '',
+    LOCATION            TEXT COLLATE NOCASE DEFAULT '',
+    FREESHIP            YESNO DEFAULT 0,
+    TYPE                TEXT COLLATE NOCASE DEFAULT '',
+    NEWITEM             YESNO DEFAULT 0,
+    GIFT_CARD           TEXT COLLATE NOCASE,
+    ISDELETED           TEXT COLLATE NOCASE DEFAULT 'N'
+);
+
+-- Stock changes, written by LOG_INVENTORY_CHANGE.
+CREATE TABLE POS_INVENTORY_LOG (
+    TABLE_ID            LONG PRIMARY KEY,
+    USERNAME            TEXT COLLATE NOCASE,
+    PTYPE               TEXT COLLATE NOCASE,
+    INVCTL              TEXT COLLATE NOCASE,
+    SKU                 TEXT COLLATE NOCASE,
+    ADJUST_QTY          LONG NOT NULL DEFAULT 0,
+    ADJUST_TYPE         TEXT COLLATE NOCASE,
+    ADJUST_COST         CURRENCY NOT NULL DEFAULT 0,
+    DATETIMESTAMP       DATETIME,
+    ORDER_NO            LONG,
+    ISDELETED           TEXT COLLATE NOCASE DEFAULT 'N'
+);
+
+-- Gift card movements: CARDACTION 'A' adds, 'R' redeems.
+CREATE TABLE POS_GIFTCARDS (
+    TABLE_ID            LONG PRIMARY KEY,
+    CUSTOMER_ID         LONG,
+    BARCODE             TEXT COLLATE NOCASE,
+    CARDACTION          TEXT COLLATE NOCASE NOT NULL,
+    CARDAMOUNT          CURRENCY NOT NULL DEFAULT 0,
+    ORDER_NO            LONG,
+    QUOTE_NO            LONG,
+    ISDELETED           TEXT COLLATE NOCASE DEFAULT 'N',
+    DATETIMESTAMP       DATETIME
+);
+
+-- Referral sources.
+CREATE TABLE POS_SOURCE (
+    SOURCE_ID           LONG PRIMARY KEY,
+    SOURCE_NAME         TEXT COLLATE NOCASE NOT NULL,
+    ISDELETED           TEXT COLLATE NOCASE DEFAULT 'N'
+);
+
+-- Stores; POS_ORDERS.STORE_CODE holds a STORE_NAME.
+CREATE TABLE POS_STORES (
+    STORE_ID            LONG PRIMARY KEY,
+    STORE_NAME          TEXT COLLATE NOCASE NOT NULL,
+    STORE_ADDRESS       TEXT COLLATE NOCASE,
+    STORE_CITY          TEXT COLLATE NOCASE,
+    STORE_STATE         TEXT COLLATE NOCASE,
+    STORE_ZIP           TEXT COLLATE NOCASE,
+    STORE_PHONE         TEXT COLLATE NOCASE,
+    STORE_FAX           TEXT COLLATE NOCASE,
+    ISDELETED           TEXT COLLATE NOCASE DEFAULT 'N'
+);
+
+-- Quotes (invoices): QUOTE_STATUS 'C' converted to ORDER_NO, 'D' deleted, NULL open.
+CREATE TABLE POS_QUOTE (
+    QUOTE_NO            LONG PRIMARY KEY,
+    ORDER_NO            LONG,
+    QUOTE_STATUS        TEXT COLLATE NOCASE,
+    ORDER_DATE          DATETIME,
+    CUSTOMER_ID         LONG,
+    CUST_LASTNAME       TEXT COLLATE NOCASE,
+    CUST_FIRSTNAME      TEXT COLLATE NOCASE,
+    SOURCE_ID           LONG,
+    STORE_CODE          TEXT COLLATE NOCASE,
+    PAY_TYPE            TEXT COLLATE NOCASE,
+    AFFILIATE_NAME      TEXT COLLATE NOCASE,
+    SUBTOTAL            CURRENCY,
+    SHIPPING            CURRENCY,
+    DISCOUNT            CURRENCY,
+    TAX                 CURRENCY,
+    GIFT_CERT_AMT       CURRENCY,
+    TOTAL               CURRENCY
+);
+
+-- Quote lines; an item rename updates their UPC_SCAN.
+CREATE TABLE POS_QUOTE_DETAIL (
+    TABLE_ID            LONG PRIMARY KEY,
+    QUOTE_NO            LONG,
+    UPC_SCAN            TEXT COLLATE NOCASE
+);
+
+-- First rows.
+INSERT INTO POS_SETTINGS (TABLE_ID, TAXRATE, EVENTCODE, DELIVERY_FEE, TRIP_FEE, SERVICE_FEE, TABLE_LOCK)
+    VALUES (1, 0, 'POS', 0, 0, 0, '');
+
+INSERT INTO POS_USERS (TABLE_ID, USERID, USERNAME, USERPASS, ACCESSPRIV, ISDELETED)
+    VALUES (1, 'ADMIN', 'Administrator', 'ADMIN', 'RDPI', 'N');
+
+INSERT INTO POS_SOURCE (SOURCE_ID, SOURCE_NAME, ISDELETED)
+    VALUES (1, 'Store', 'N');

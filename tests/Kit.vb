@@ -1,0 +1,147 @@
+Imports System.IO
+Imports System.Reflection
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' What the tests share: a fresh copy of the program's empty database in a temporary working
+''' folder, set up as MAIN sets it up, and answers for the modal dialogs the program opens.
+''' </summary>
+Public Module Kit
+    ''' <summary>Texts of the message boxes shown since the last NewDb, in order.</summary>
+    Public ReadOnly Messages As New List(Of String)
+    Private ReadOnly Pending As New Queue(Of Action(Of Form))
+    Private ReadOnly Seen As New HashSet(Of Form)
+    Private WithEvents Tick As Timer
+    Private TickThread As Threading.Thread
+
+    ''' <summary>
+    ''' Makes a new working folder holding POSPRO.INI and PosData.MDB (the build's POSDATA.NEW),
+    ''' points the program's globals at it as MAIN and frmMAIN_Load do, and returns its path.
+    ''' </summary>
+    Public Function NewDb() As String
+        Dim dir As String = Path.Combine(Path.GetTempPath(), "pos-" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(dir)
+        Dim bin As String = AppDomain.CurrentDomain.BaseDirectory
+        File.Copy(Path.Combine(bin, "POSDATA.NEW"), Path.Combine(dir, "PosData.MDB"))
+        File.Copy(Path.Combine(bin, "POSPRO.INI"), Path.Combine(dir, "POSPRO.INI"))
+        Environment.CurrentDirectory = dir
+        demoversion = True
+        g_startpath = dir
+        g_inifile = dir & "\POSPRO.INI"
+        usedb = "ACCESS"
+        mdbfile = "PosData.MDB"
+        mdbconn = "Provider=Microsoft.Jet.OLEDB.4.0;Data source=PosData.MDB;Jet OLEDB:Database Password=YOUR_DB_PASSWORD;"
+        akmconn = "Provider=Microsoft.Jet.OLEDB.4.0;Data source="
+        g_akmproshop_db = ""
+        Messages.Clear()
+        Pending.Clear()
+        Return dir
+    End Function
+
+    ''' <summary>Lets the message loop run until the condition holds, failing after ten seconds.</summary>
+    Public Sub Pump(ByVal condition As Func(Of Boolean))
+        Dim until As DateTime = DateTime.Now.AddSeconds(10)
+        Do Until condition()
+            If DateTime.Now > until Then Throw New TimeoutException("the condition never held; open: " & String.Join(", ", Application.OpenForms.Cast(Of Form).Select(Function(f) f.Name)) & "; messages: " & String.Join(" | ", Messages))
+            Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        Loop
+    End Sub
+
+    ''' <summary>An answer for frmLogin: types the user id and password and presses OK.</summary>
+    Public Function LogIn(ByVal user As String, ByVal password As String) As Action(Of Form)
+        Return Sub(f)
+                   Dim dlg As frmLogin = f
+                   dlg.txtUSERID.Text = user
+                   dlg.txtPASSWORD.Text = password
+                   dlg.cmdOK.PerformClick()
+               End Sub
+    End Function
+
+    ''' <summary>
+    ''' Starts the program as MAIN does after its INI reads, on a fresh database: the demo screen
+    ''' is passed with Begin and ADMIN logs in. Returns the main window, shown.
+    ''' </summary>
+    Public Function StartMain() As frmMAIN
+        NewDb()
+        ASSIGN_LICENSE()
+        UPDATEDB()
+        Add_Cash_Customer()
+        Dim main As New frmMAIN
+        Answer(Press("cmdBegin"), LogIn("admin", "admin"))
+        main.Show()
+        main.Activate()
+        Pump(Function() g_loggedon)
+        Return main
+    End Function
+
+    ''' <summary>Rows of a query run through the program's own SQL_DATATABLE.</summary>
+    Public Function Rows(ByVal sql As String) As DataTable
+        Dim dt As New DataTable
+        Assert.NotEqual(-1, SQL_DATATABLE(dt, sql, "ACCESS"))
+        Return dt
+    End Function
+
+    ''' <summary>
+    ''' Queues answers for the next modal windows (message boxes included), one each, in order.
+    ''' A modal window that comes with no answer queued is closed with its first button.
+    ''' </summary>
+    Public Sub Answer(ByVal ParamArray actions() As Action(Of Form))
+        For Each a In actions
+            Pending.Enqueue(a)
+        Next
+        ' A Windows Forms timer ticks in the message loops of the thread that started it.
+        If TickThread IsNot Threading.Thread.CurrentThread Then
+            If Tick IsNot Nothing Then Tick.Dispose()
+            Tick = New Timer With {.Interval = 50}
+            Tick.Start()
+            TickThread = Threading.Thread.CurrentThread
+        End If
+    End Sub
+
+    ''' <summary>An answer that presses the button whose text or name is given.</summary>
+    Public Function Press(ByVal button As String) As Action(Of Form)
+        Return Sub(f) Click(f, button)
+    End Function
+
+    Public Sub Click(ByVal f As Form, ByVal button As String)
+        Dim b As Button = FindButton(f, button.Replace("&", ""))
+        If b Is Nothing Then Throw New InvalidOperationException("no button " & button & " on " & f.Text)
+        b.PerformClick()
+    End Sub
+
+    Private Function FindButton(ByVal c As Control, ByVal key As String) As Button
+        For Each child As Control In c.Controls
+            If TypeOf child Is Button AndAlso (child.Text.Replace("&", "") = key OrElse child.Name = key) Then Return child
+            Dim inner As Button = FindButton(child, key)
+            If inner IsNot Nothing Then Return inner
+        Next
+        Return Nothing
+    End Function
+
+    Private Sub Tick_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles Tick.Tick
+        Dim top As Form = Nothing
+        For Each f As Form In Application.OpenForms
+            If f.Modal AndAlso f.Visible AndAlso Not Seen.Contains(f) Then top = f
+        Next
+        If top Is Nothing Then Exit Sub
+        Seen.Add(top)
+        Dim text As FieldInfo = top.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
+        If text IsNot Nothing Then Messages.Add(CStr(text.GetValue(top)))
+        If Pending.Count > 0 Then
+            Pending.Dequeue()(top)
+        ElseIf text IsNot Nothing Then
+            FirstButton(top).PerformClick()
+        Else
+            top.Close()
+        End If
+    End Sub
+
+    Private Function FirstButton(ByVal f As Form) As Button
+        For Each c As Control In f.Controls
+            If TypeOf c Is Button Then Return c
+        Next
+        Return Nothing
+    End Function
+End Module
