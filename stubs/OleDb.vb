@@ -169,6 +169,9 @@ Namespace Global.System.Data.OleDb
             s = Regex.Replace(s, "\bMid\s*\(", "substr(", Opts)
             ' "/" always divides as real numbers in Jet
             s = s.Replace("/", "*1.0/")
+            ' SUM always real, as Jet's Currency sum keeps its type: SQLite's is an integer when every
+            ' value is whole, and a later fractional sum filled into that DataTable column is cut.
+            s = Regex.Replace(s, "\bSUM\s*\(", "1.0*SUM(", Opts)
             ' An alias used later in its own SELECT list, in each half of a UNION
             Dim parts() As String = Regex.Split(s, "(\bUNION\s+(?:ALL\s+)?)", Opts)
             For i As Integer = 0 To parts.Length - 1 Step 2

@@ -20,6 +20,8 @@ Public Module Kit
     ''' points the program's globals at it as MAIN and frmMAIN_Load do, and returns its path.
     ''' </summary>
     Public Function NewDb() As String
+        CloseAll()
+        g_loggedon = False
         Dim dir As String = Path.Combine(Path.GetTempPath(), "pos-" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(dir)
         Dim bin As String = AppDomain.CurrentDomain.BaseDirectory
@@ -38,6 +40,21 @@ Public Module Kit
         Pending.Clear()
         Return dir
     End Function
+
+    ''' <summary>
+    ''' Disposes the windows the program opened and left undisposed: Mono would otherwise finalize
+    ''' them at the end of the run, which can crash it.
+    ''' </summary>
+    Public Sub CloseAll()
+        For Each f As Form In Application.OpenForms.Cast(Of Form).Concat(Seen).ToList()
+            f.Dispose()
+        Next
+        Seen.Clear()
+        ' Those never shown (closed in their Load) are finalized now, while the fonts they lay
+        ' out with are alive.
+        GC.Collect()
+        GC.WaitForPendingFinalizers()
+    End Sub
 
     ''' <summary>Lets the message loop run until the condition holds, failing after ten seconds.</summary>
     Public Sub Pump(ByVal condition As Func(Of Boolean))
@@ -130,7 +147,16 @@ Public Module Kit
         Dim text As FieldInfo = top.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
         If text IsNot Nothing Then Messages.Add(CStr(text.GetValue(top)))
         If Pending.Count > 0 Then
-            Pending.Dequeue()(top)
+            ' Run after this tick returns, so that the timer can answer a window the answer opens.
+            Dim answer As Action(Of Form) = Pending.Dequeue()
+            top.BeginInvoke(New Action(Sub()
+                                           Try
+                                               answer(top)
+                                           Catch ex As Exception
+                                               Messages.Add("answer failed: " & ex.Message)
+                                               top.Close()
+                                           End Try
+                                       End Sub))
         ElseIf text IsNot Nothing Then
             FirstButton(top).PerformClick()
         Else
@@ -145,3 +171,12 @@ Public Module Kit
         Return Nothing
     End Function
 End Module
+
+''' <summary>A test class whose windows are disposed after each test.</summary>
+Public MustInherit Class UiTest
+    Implements IDisposable
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        CloseAll()
+    End Sub
+End Class

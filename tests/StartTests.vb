@@ -1,5 +1,6 @@
 ''' <summary>The start and the log-in, through MAIN's steps and frmMAIN as the program runs them.</summary>
 Public Class StartTests
+    Inherits UiTest
     <Fact>
     Public Sub StartReachesLoginAndAdminOpensTheMenus()
         Dim main As frmMAIN = StartMain()
