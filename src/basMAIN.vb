@@ -1416,7 +1416,7 @@ Module basMAIN
         l_backupto = p_backupto
         l_date = Now.ToString("yyyy-MM-dd")
         l_backupfrom = Application.StartupPath
-        l_filefrom = "PosData.Mdb"
+        l_filefrom = "PosData.MDB"
         l_fileto = "PosData_" & l_date & ".mdb"
         back_it_up = COPY_THE_FILE(l_backupfrom, l_backupto, l_filefrom, l_fileto)
         If back_it_up = True Then

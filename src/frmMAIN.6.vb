@@ -158,7 +158,7 @@ Partial Public Class frmMAIN
                 ' source replaces every name, address and contact field from POS_CUSTOMERS, and
                 ' the customer discount is cleared.
                 If Not Trim(g_akmproshop_db) = "" And txtAKMPROSHOP_ID.Text * 1 > 0 Then
-                    If SQL_DATATABLE(rsCUST, "SELECT * FROM BPBOWLER WHERE BP_PIDNUM=" & CLng(txtAKMPROSHOP_ID.Text), "AKM", "") = 1 Then
+                    If SQL_DATATABLE(rsCUST, "SELECT * FROM BPBOWLER WHERE BP_PIDNUM=" & CLng(txtAKMPROSHOP_ID.Text), "RENVIREL", "") = 1 Then
                         row = rsCUST.Rows(0)
                         txtFIRSTNAME.Text = Trim(FN(row("BP_PFNAME")))
                         txtLASTNAME.Text = Trim(FN(row("BP_PLNAME")))

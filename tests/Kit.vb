@@ -12,8 +12,10 @@ Public Module Kit
     Public ReadOnly Messages As New List(Of String)
     Private ReadOnly Pending As New Queue(Of Action(Of Form))
     Private ReadOnly Seen As New HashSet(Of Form)
+    Private ReadOnly Known As New HashSet(Of Form)
     Private WithEvents Tick As Timer
     Private TickThread As Threading.Thread
+    Private Waited As Integer
 
     ''' <summary>
     ''' Makes a new working folder holding POSPRO.INI and PosData.MDB (the build's POSDATA.NEW),
@@ -46,14 +48,11 @@ Public Module Kit
     ''' them at the end of the run, which can crash it.
     ''' </summary>
     Public Sub CloseAll()
-        For Each f As Form In Application.OpenForms.Cast(Of Form).Concat(Seen).ToList()
+        For Each f As Form In Application.OpenForms.Cast(Of Form).Concat(Seen).Concat(Known).ToList()
             f.Dispose()
         Next
         Seen.Clear()
-        ' Those never shown (closed in their Load) are finalized now, while the fonts they lay
-        ' out with are alive.
-        GC.Collect()
-        GC.WaitForPendingFinalizers()
+        Known.Clear()
     End Sub
 
     ''' <summary>Lets the message loop run until the condition holds, failing after ten seconds.</summary>
@@ -140,9 +139,13 @@ Public Module Kit
     Private Sub Tick_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles Tick.Tick
         Dim top As Form = Nothing
         For Each f As Form In Application.OpenForms
+            Known.Add(f) ' a window closed in its own Load is seen only here
             If f.Modal AndAlso f.Visible AndAlso Not Seen.Contains(f) Then top = f
         Next
         If top Is Nothing Then Exit Sub
+        ' Mono ignores Close while another modal window is the active one: wait (a while) for it.
+        If Form.ActiveForm IsNot top AndAlso Waited < 40 Then Waited += 1 : Exit Sub
+        Waited = 0
         Seen.Add(top)
         Dim text As FieldInfo = top.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
         If text IsNot Nothing Then Messages.Add(CStr(text.GetValue(top)))
@@ -177,6 +180,7 @@ Public MustInherit Class UiTest
     Implements IDisposable
 
     Public Sub Dispose() Implements IDisposable.Dispose
+        demoversion = True
         CloseAll()
     End Sub
 End Class
