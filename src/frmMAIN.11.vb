@@ -219,7 +219,7 @@ Partial Public Class frmMAIN
         If p_customer_source = "AKM" Then
 
             xSQL = "SELECT * FROM BPBOWLER WHERE BP_PIDNUM=" & p_customer_id
-            cRESULT = SQL_DATATABLE(tempDT, xSQL, "AKM", "")
+            cRESULT = SQL_DATATABLE(tempDT, xSQL, "RENVIREL", "")
 
             If cRESULT = 1 Then
 

@@ -86,7 +86,7 @@ Public Class frmSELCUST
 
             SQL_DATATABLE(dt, POS_CUSTOMER_SQL, usedb, "")
             ' The AKM query runs second into the same dt, after the POS query has filled it.
-            SQL_DATATABLE_NOCLEAR(dt, AKM_CUSTOMER_SQL, "AKM", "")
+            SQL_DATATABLE_NOCLEAR(dt, AKM_CUSTOMER_SQL, "RENVIREL", "")
         Else
             SQL_DATATABLE(dt, POS_CUSTOMER_SQL, usedb, "")
         End If

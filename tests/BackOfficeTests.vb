@@ -274,5 +274,18 @@ Public Class BackOfficeTests
         Assert.Equal("1 NEWTOWN", Text("SELECT BP_PIDNUM, BP_PCITY FROM BPBOWLER", "RENVIREL"))
         Assert.Equal("NEWTOWN 1", Text("SELECT CUST_CITY, AKMPROSHOP_ID FROM POS_CUSTOMERS WHERE CUST_LASTNAME='SMITH'"))
         Assert.Equal({"New Sale Order 1 Saved!"}, Messages)
+        ' A bowler of the second database is picked as the customer (frmSELCUST, GET_CUST).
+        DO_QUERY("INSERT INTO BPBOWLER (BP_PIDNUM, BP_PLNAME, BP_PFNAME, BP_PCITY) VALUES (2, 'JONES', 'AL', 'MIDTOWN')", "RENVIREL")
+        main.cmdNEW_ORDER.PerformClick()
+        Answer(Keep(Sub(f)
+                        Dim g As DataGrid = CType(f, frmSELCUST).DataGrid1
+                        Dim dv As DataView = g.DataSource
+                        For i As Integer = 0 To dv.Count - 1
+                            If dv(i)("CSOURCE") = "AKM" AndAlso dv(i)("CUSTOMER_ID") = 2 Then g.CurrentRowIndex = i
+                        Next
+                        Click(f, "cmdSELCUST")
+                    End Sub))
+        main.cmdSELCUST.PerformClick()
+        Assert.Equal("JONES AL MIDTOWN 2", String.Join(" ", main.txtLASTNAME.Text, main.txtFIRSTNAME.Text, main.txtCITY.Text, main.txtAKMPROSHOP_ID.Text))
     End Sub
 End Class
