@@ -183,7 +183,7 @@ Public Class frmADDLI
                 Dim SQL2 As Object
                 Dim myField As Object
 
-                myField = "table_id, ptype, category, sku, invctl, title, author, retail, price, cost, "
+                myField = "table_id, ptype, category, sku, invctl, title, author, retail, price, cost, discrate, "
                 myField = myField & "in_stock, reorder_level, remaining, sold, "
                 myField = myField & "isbn, shipping_add, Quantityonorder, Quantityonbackorder, Weight, Reviews, Savings, "
                 myField = myField & "availability, dimensions, rating, topic, location, freeship, type, newitem, isdeleted"

@@ -65,6 +65,7 @@ Public Class frmGIFTCARD
         g_description = txtBARCODE.Text
         g_ret_price = CDbl(txtCARDAMOUNT.Text)
         g_price = CDbl(txtCHARGEDAMT.Text)
+        g_discrate = 0
 
 
         Me.Close()

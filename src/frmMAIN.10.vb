@@ -9,9 +9,9 @@ Partial Public Class frmMAIN
 #Region " *** INPUT ACTIONS ***"
     'INPUT SCANS AND KEYS TO FIND ITEMS
     Private Sub cmdALI_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdALI.Click
-        ' objDataRow is late-bound (Object), so the column arithmetic on the cart rows below
-        ' is resolved at run time from the row's column values.
-        Dim objDataRow As Object
+        ' The column arithmetic on the cart rows below is resolved at run time from the row's
+        ' column values.
+        Dim objDataRow As DataRow
         Dim dtDataTable As DataTable
         Dim strMSG As Object
         ' Both start as empty strings because the description prompt is skipped when the

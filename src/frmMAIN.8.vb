@@ -258,7 +258,7 @@ Partial Public Class frmMAIN
     Private Function CART_ADDGIFTCARD(ByVal p_upcscan As String)
         Dim tmpT As New DataTable
         Dim sSQL
-        Dim cr
+        Dim cr As DataRow
         Dim frmG As frmGIFTCARD
         ' At least one undeleted product flagged as a gift card must exist before a card can be
         ' sold.

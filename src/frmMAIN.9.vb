@@ -200,6 +200,16 @@ end_here:
 
     End Function
 
+    ' Mono's grid loses its current row for good when a first line is added to an empty cart
+    ' bound to it, or a line is deleted, so the grid lets go of the cart meanwhile.
+    Private Sub Cart_RowChanging(ByVal sender As Object, ByVal e As DataRowChangeEventArgs) Handles Cart.RowChanging, Cart.RowDeleting
+        If e.Action = DataRowAction.Delete OrElse (e.Action = DataRowAction.Add AndAlso CART_GETCOUNT() = 0) Then DataGrid1.DataSource = Nothing
+    End Sub
+
+    Private Sub Cart_RowChanged(ByVal sender As Object, ByVal e As DataRowChangeEventArgs) Handles Cart.RowChanged, Cart.RowDeleted
+        If DataGrid1.DataSource Is Nothing Then DataGrid1.DataSource = Cart
+    End Sub
+
     Private Function CART_DELETE() As Object
         Dim i As Long
         Dim x As Object = DataGrid1.CurrentRowIndex

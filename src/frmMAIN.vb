@@ -70,7 +70,7 @@ Partial Public Class frmMAIN
     ''' Cart and affil are declared without New, so both are Nothing until some code assigns a
     ''' table; reading their Rows or Columns before that throws a NullReferenceException.
     ''' </summary>
-    Dim Cart As DataTable
+    Dim WithEvents Cart As DataTable
     Dim affil As DataTable
     ''' <summary>
     ''' The four lookup tables declared here exist from construction, but each starts with no

@@ -111,6 +111,8 @@ Public Class frmSELITEM
             strsql = strsql & " AND TITLE LIKE '" & Replace(lblLIKE.Text, "'", "''") & "%'"
         End If
         strsql = strsql & " ORDER BY TITLE,AUTHOR"
+        ' Unbound while it refills, or Mono's grid loses its current row for good.
+        DataGrid1.DataSource = Nothing
         SQL_DATATABLE(dt, strsql, usedb, "")
 
         ' DiscRate is stored as a whole percent and changed here to a fraction, with null treated

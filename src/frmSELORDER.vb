@@ -179,7 +179,6 @@ Public Class frmSELORDER
         ' ten rows and blocks print, preview and export.
         If demoversion_key <> "QWERTY" Then demoversion = True
 
-        Application.DoEvents()
         ' Customer picking happens only when p_flag is True, which only cmdGO_Click passes.
         ' g_customer_id decides the result: above 0 loads that customer's name and saves it to the
         ' globals, -1 clears the selection, and any other value leaves the current customer in
@@ -529,6 +528,8 @@ Public Class frmSELORDER
         If PrintDialog1.ShowDialog = DialogResult.OK Then
             printer_name = PrintDialog1.PrinterSettings.PrinterName
             pdORDERS.PrinterSettings.PrinterName = printer_name
+            ' Under Mono a preview leaves its own controller on the document; print through the standard one.
+            pdORDERS.PrintController = New System.Drawing.Printing.StandardPrintController
             pdORDERS.Print()
             Exit Sub
         End If

@@ -191,7 +191,10 @@ Public Class frmSOURCES
             End If
             rowdel = rowdel + 1
         Next
+        ' Mono's grid keeps a deleted last row as its current row, so it lets go of dt meanwhile.
+        DataGrid1.DataSource = Nothing
         dt.Rows(rowdel).Delete()
+        DataGrid1.DataSource = dt
         lchanges = True
     End Sub
 
