@@ -119,6 +119,8 @@ Partial Public Class frmMAIN
             PrintDocument1.PrinterSettings.PrinterName = p_printer_name
 
             ' - POS Receipt Slips
+            ' Under Mono a preview leaves its own controller on the document; print through the stand-in.
+            PrintDocument1.PrintController = New PostScriptPrintController
             PrintDocument1.Print()
         End If
 

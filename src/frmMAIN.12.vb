@@ -212,7 +212,7 @@ Partial Public Class frmMAIN
             Dim p_count As Integer = Cart.Rows.Count
             If p_count > 0 Then
                 For p_sum As Integer = p_printcartpos To p_count - 1
-                    g = SPLIT_STRING(e, Cart.Rows(p_sum)("DESCRIPTION").ToString, font_forms, x_width, lp)
+                    g = SPLIT_STRING(e, Cart.Rows(p_sum)("DESCRIPTION").ToString, font_descr, x_width, lp)
                     If g > 0 Then
                         For i As Integer = 0 To g - 1
                             y_pos = y_pos + font_descr.Height

@@ -26,8 +26,8 @@ Partial Public Class frmREPORT
         g_cancel_calc_stock = False
         panelEOD.Visible = False
 
-        dtSELDATE.Text = Date.Now
-        dtSELDATEEND.Text = Date.Now
+        dtSELDATE.Value = Date.Now
+        dtSELDATEEND.Value = Date.Now
 
         ' Fills the reorder level choices with the whole numbers 0 through 100, which is 101
         ' entries. cmdDisplayReport passes the chosen text on as the reorder level.

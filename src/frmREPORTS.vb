@@ -37,6 +37,8 @@ Partial Public Class frmREPORT
         If (PrintDialog1.ShowDialog() = DialogResult.OK) Then
             myPRINTER = PrintDialog1.PrinterSettings.PrinterName
             pdEOD_ORDERTOTALS.PrinterSettings.PrinterName = myPRINTER
+            ' Under Mono a preview leaves its own controller on the document; print through the stand-in.
+            pdEOD_ORDERTOTALS.PrintController = New PostScriptPrintController
             pdEOD_ORDERTOTALS.Print()
         End If
     End Sub

@@ -191,7 +191,7 @@ Partial Public Class frmREPORT
         deposit_amount = 0
         ' Joins headers to their detail lines so each line's order status is known; one row is
         ' returned per detail line.
-        sql_det = "SELECT O.ORDER_NO, O.PAY_TYPE, O.ORDER_STATUS, OD.UPC_SCAN, OD.COST, OD.TOTAL_PRICE " & _
+        sql_det = "SELECT O.ORDER_NO, O.PAY_TYPE, O.ORDER_STATUS, OD.UPC_SCAN, OD.COST, OD.QTY, OD.TOTAL_PRICE " & _
         "FROM POS_ORDERS O,POS_ORDERS_DETAIL OD " & _
         "WHERE O.ORDER_NO=OD.ORDER_NO"
         If chkAllDates.Checked <> True Then
@@ -206,8 +206,8 @@ Partial Public Class frmREPORT
         ' not from header totals.
         For Each dr In dtdet.Rows
             If FN(dr("ORDER_STATUS")) <> "V" Then 'not voided
-                ' COST is summed once per detail line as stored, skipping lines of voided orders.
-                cost_of_goods = cost_of_goods + CDbl(dr("COST"))
+                ' Each line costs its unit COST times its QTY, skipping lines of voided orders.
+                cost_of_goods = cost_of_goods + CDbl(dr("COST")) * CDbl(dr("QTY"))
                 ' A line counts as a gift card sale only when its UPC_SCAN is exactly "GIFTCARD";
                 ' its TOTAL_PRICE goes into the "Total Gift Cards Bought" figure.
                 If dr("UPC_SCAN") = "GIFTCARD" Then

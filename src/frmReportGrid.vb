@@ -781,13 +781,14 @@ Public Class frmReportGrid
             Me.DataGrid1.TableStyles.Add(dgts2)
         End If
         ' Applied for every report after the branch-specific style is in place. The grid is reset
-        ' to the first row, and the shared g_currentrowindex2 is kept in step with it.
+        ' to the first row, if any (Mono's grid throws on an empty one), and the shared
+        ' g_currentrowindex2 is kept in step with it.
         dt.DefaultView.AllowNew = False
         dt.DefaultView.AllowEdit = False
         dt.DefaultView.AllowDelete = False
         DataGrid1.DataSource = dt.DefaultView
         DataGrid1.Refresh()
-        DataGrid1.CurrentRowIndex = 0
+        If dt.DefaultView.Count > 0 Then DataGrid1.CurrentRowIndex = 0
         g_currentrowindex2 = 0
     End Sub
 
@@ -887,6 +888,8 @@ Public Class frmReportGrid
             prtr = PrintDialog1.PrinterSettings.PrinterName
             pdDOCUMENT.DefaultPageSettings.Landscape = True
             pdDOCUMENT.PrinterSettings.PrinterName = prtr
+            ' Under Mono a preview leaves its own controller on the document; print through the stand-in.
+            pdDOCUMENT.PrintController = New PostScriptPrintController
             pdDOCUMENT.Print()
         End If
     End Sub
@@ -948,12 +951,13 @@ Public Class frmReportGrid
             For k = 1 To print_field_count
                 Dim mydata As Object, mydataout As Object
                 mydata = drv.Item(print_field_mappingname(k))
-                ' Dates use the short date format and fall back to "----" when formatting throws.
+                ' Dates, also those kept as text (One Product Per Line), use the short date format
+                ' and fall back to "----" when the value is no date.
                 ' Money columns use the same currency pattern as the grid.
                 Select Case CStr(print_field_mappingname(k))
                     Case "LAST_UPDATE"
                         Try
-                            mydata = Format(mydata, "d")
+                            mydata = Format(CDate(mydata), "d")
                         Catch ex As Exception
                             mydata = "----"
                         End Try
@@ -1002,7 +1006,7 @@ Public Class frmReportGrid
             Else
                 mystring = mystring & txtTOTAL5.Text & "       "
             End If
-            If InStr(UCase(txtTOTAL6.Text), "COST") > 0 Or InStr(UCase(txtTOTAL5.Text), "PROFIT") > 0 Then
+            If InStr(UCase(txtTOTAL6.Text), "COST") > 0 Or InStr(UCase(txtTOTAL6.Text), "PROFIT") > 0 Then
             Else
                 mystring = mystring & txtTOTAL6.Text
             End If

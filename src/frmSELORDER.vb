@@ -528,8 +528,8 @@ Public Class frmSELORDER
         If PrintDialog1.ShowDialog = DialogResult.OK Then
             printer_name = PrintDialog1.PrinterSettings.PrinterName
             pdORDERS.PrinterSettings.PrinterName = printer_name
-            ' Under Mono a preview leaves its own controller on the document; print through the standard one.
-            pdORDERS.PrintController = New System.Drawing.Printing.StandardPrintController
+            ' Under Mono a preview leaves its own controller on the document; print through the stand-in.
+            pdORDERS.PrintController = New PostScriptPrintController
             pdORDERS.Print()
             Exit Sub
         End If
