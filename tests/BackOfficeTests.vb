@@ -15,27 +15,6 @@ Public Class BackOfficeTests
                End Sub
     End Function
 
-    ''' <summary>
-    ''' Clicks a menu item and does the work in the window it opens. The work is posted into that
-    ''' window's own modal loop, so the message boxes it opens get their answers; the window is
-    ''' closed when the work is done, and a failed assertion is thrown again here.
-    ''' </summary>
-    Private Sub Open(ByVal item As MenuItem, ByVal work As Action(Of Form))
-        Dim err As Exception = Nothing
-        Answer(Keep(Sub(f) f.BeginInvoke(New MethodInvoker(Sub()
-                                                               Try
-                                                                   work(f)
-                                                               Catch ex As Exception
-                                                                   err = ex
-                                                               End Try
-                                                               If Not f.Visible Then Exit Sub
-                                                               Pump(Function() Form.ActiveForm Is f)
-                                                               f.Close()
-                                                           End Sub))))
-        item.PerformClick()
-        If err IsNot Nothing Then Throw err
-    End Sub
-
     ''' <summary>The rows of a query as text: values joined by spaces, rows by bars.</summary>
     Private Function Text(ByVal sql As String, Optional ByVal db As String = "ACCESS") As String
         Dim dt As New DataTable
@@ -46,7 +25,7 @@ Public Class BackOfficeTests
     <Fact>
     Public Sub InventoryEditorAddsEditsAndDeletesItems()
         Dim main As frmMAIN = StartMain()
-        Open(main.mnuEditProductInventory, Sub(f)
+        Work(AddressOf main.mnuEditProductInventory.PerformClick, Sub(f)
             Dim e As frmEditInv = f
             e.txtinvctl.Text = "BALL1"
             e.txtdescription.Text = "Blue Ball"
@@ -104,7 +83,7 @@ Public Class BackOfficeTests
                        p.chkEditInventoryProduct.Checked = True
                        p.cmdSAVE.PerformClick()
                    End Sub
-        Open(main.mnuPassword, Sub(f)
+        Work(AddressOf main.mnuPassword.PerformClick, Sub(f)
             fill(f, "clerk", "pw")
             demoversion = False
             Dim p As frmPass = f
@@ -118,8 +97,8 @@ Public Class BackOfficeTests
             Answer(Keep(Press("Yes")))
             p.cmdDELETE.PerformClick()
         End Sub)
-        Open(main.mnuLogIn, Sub(f) LogIn("temp", "pw")(f))
-        Open(main.mnuLogIn, Sub(f) LogIn("clerk", "new")(f))
+        Work(AddressOf main.mnuLogIn.PerformClick, Sub(f) LogIn("temp", "pw")(f))
+        Work(AddressOf main.mnuLogIn.PerformClick, Sub(f) LogIn("clerk", "new")(f))
         Assert.Equal({"You cannot save any additional users in this demo version.  Please use 'Admin' for username and 'Admin' for the password!",
                       "User: clerk Saved!", "User: temp Saved!", "User: CLERK Updated!", "Are you sure you want to delete user: TEMP?", "User: TEMP Deleted!",
                       "The user id or password is wrong. Please try again."}, Messages)
@@ -134,7 +113,7 @@ Public Class BackOfficeTests
         Dim main As frmMAIN = StartMain()
         DO_QUERY("INSERT INTO POS_PRODUCTS (TABLE_ID, PTYPE, INVCTL, TITLE, CATEGORY, PRICE, ISDELETED) VALUES (1, 'PRODUCT', 'BALL1', 'Ball', 'BALLS', 100, 'N')")
         DO_QUERY("INSERT INTO POS_PRODUCTS (TABLE_ID, PTYPE, INVCTL, TITLE, CATEGORY, PRICE, ISDELETED) VALUES (2, 'PRODUCT', 'DRILL', 'Drilling', 'SERVICE', 20, 'N')")
-        Open(main.mnuSETTINGS, Sub(f)
+        Work(AddressOf main.mnuSETTINGS.PerformClick, Sub(f)
             Dim s As frmSETTINGS = f
             s.txtTAXRATE.Text = "8"
             s.txtLegalese.Text = "No refunds"
@@ -162,7 +141,7 @@ Public Class BackOfficeTests
         Dim main As frmMAIN = StartMain()
         main.mnuSETUPDB.PerformClick()
         demoversion = False
-        Open(main.mnuSETUPDB, Sub(f)
+        Work(AddressOf main.mnuSETUPDB.PerformClick, Sub(f)
             Dim d As frmDBSETUP = f
             Assert.Equal("PosData.MDB", d.txtAccessPath.Text)
             d.txtAccessPath.Text = "/data/Pos.mdb"
@@ -190,7 +169,7 @@ Public Class BackOfficeTests
         Shell("chmod +x " & browser, AppWinStyle.Hide, True)
         Dim click = Sub(a As frmABOUT) GetType(LinkLabel).GetMethod("OnLinkClicked", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(a.lblcapATKWEB, {New LinkLabelLinkClickedEventArgs(New LinkLabel.Link())})
         Try
-            Open(main.mnuABOUT, Sub(f)
+            Work(AddressOf main.mnuABOUT.PerformClick, Sub(f)
                 Dim a As frmABOUT = f
                 Assert.Equal({"Sample Lanes Inc.", "Striker Ballmaster"}, {a.lblcompanyname.Text, a.lblcompanyowner.Text})
                 click(a)
@@ -266,7 +245,7 @@ Public Class BackOfficeTests
         main.cmdSAVE_ORDER.PerformClick()
         Assert.Equal("1 SMITH PAT OLDTOWN", Text("SELECT BP_PIDNUM, BP_PLNAME, BP_PFNAME, BP_PCITY FROM BPBOWLER", "RENVIREL"))
         Assert.Equal("1", Text("SELECT AKMPROSHOP_ID FROM POS_CUSTOMERS WHERE CUST_LASTNAME='SMITH'"))
-        Open(main.mnuEditCustomer, Sub(f)
+        Work(AddressOf main.mnuEditCustomer.PerformClick, Sub(f)
             Dim c As frmEditCust = f
             c.txtCITY.Text = "NEWTOWN"
             c.cmdSAVE.PerformClick()

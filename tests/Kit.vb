@@ -116,6 +116,39 @@ Public Module Kit
         End If
     End Sub
 
+    ''' <summary>An answer for InputBox: types the text and presses OK.</summary>
+    Public Function Typed(ByVal text As String) As Action(Of Form)
+        Return Sub(f)
+                   FindTextBox(f).Text = text
+                   Click(f, "OK")
+               End Sub
+    End Function
+
+    ''' <summary>
+    ''' Does the click that opens a modal window and works that window from its own message loop,
+    ''' so that the windows it opens in turn can be answered; then closes it if it is still open,
+    ''' disposes it, and throws again what the work threw.
+    ''' </summary>
+    Public Sub Work(ByVal click As Action, ByVal job As Action(Of Form))
+        Dim err As Exception = Nothing, w As Form = Nothing
+        Answer(Sub(f)
+                   w = f
+                   f.BeginInvoke(New MethodInvoker(Sub()
+                                                       Try
+                                                           job(f)
+                                                       Catch ex As Exception
+                                                           err = ex
+                                                       End Try
+                                                       If Not f.Visible Then Exit Sub
+                                                       Pump(Function() Form.ActiveForm Is f)
+                                                       f.Close()
+                                                   End Sub))
+               End Sub)
+        click()
+        w.Dispose()
+        If err IsNot Nothing Then Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(err).Throw()
+    End Sub
+
     ''' <summary>An answer that presses the button whose text or name is given.</summary>
     Public Function Press(ByVal button As String) As Action(Of Form)
         Return Sub(f) Click(f, button)
@@ -166,6 +199,15 @@ Public Module Kit
             top.Close()
         End If
     End Sub
+
+    Private Function FindTextBox(ByVal c As Control) As TextBox
+        For Each child As Control In c.Controls
+            If TypeOf child Is TextBox Then Return child
+            Dim inner As TextBox = FindTextBox(child)
+            If inner IsNot Nothing Then Return inner
+        Next
+        Return Nothing
+    End Function
 
     Private Function FirstButton(ByVal f As Form) As Button
         For Each c As Control In f.Controls

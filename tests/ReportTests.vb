@@ -10,12 +10,6 @@ Public Class ReportTests
     Private Shared ReadOnly Pe As New PrintPageEventArgs(Graphics.FromImage(New Bitmap(1, 1)), Rectangle.Empty, Rectangle.Empty, Nothing)
     Private Shared ReadOnly Reg As New Font("Arial", 15), B16 As New Font("Arial", 15, FontStyle.Bold), B12 As New Font("Arial", 12, FontStyle.Bold)
 
-    ''' <summary>StartMain, logged off first: StartMain waits on g_loggedon, left True by an earlier test.</summary>
-    Private Shared Function Start() As frmMAIN
-        g_loggedon = False
-        Return StartMain()
-    End Function
-
     ''' <summary>A product as the inventory editor keeps it, with its receipt of 10 in the inventory log.</summary>
     Private Shared Sub Product(ByVal code As String, ByVal title As String, ByVal cat As String, ByVal cost As Double, ByVal price As Double)
         Dim id As Integer = Rows("SELECT * FROM POS_PRODUCTS").Rows.Count + 1
@@ -87,14 +81,6 @@ Public Class ReportTests
                End Sub
     End Function
 
-    ''' <summary>An answer for InputBox: types the text and presses OK.</summary>
-    Private Shared Function Typed(ByVal text As String) As Action(Of Form)
-        Return Sub(f)
-                   Ctls(f).OfType(Of TextBox).First().Text = text
-                   Click(f, "OK")
-               End Sub
-    End Function
-
     Private Shared Function Ctls(ByVal c As Control) As IEnumerable(Of Control)
         Return c.Controls.Cast(Of Control).SelectMany(Function(x) {x}.Concat(Ctls(x)))
     End Function
@@ -139,28 +125,6 @@ Public Class ReportTests
         Return pg
     End Function
 
-    ''' <summary>
-    ''' Does the click that opens a modal window, works that window from its own message loop (so
-    ''' the windows it opens in turn can be answered), then closes and disposes it.
-    ''' </summary>
-    Private Shared Sub Work(ByVal click As Action, ByVal job As Action(Of Form))
-        Dim err As Exception = Nothing, w As Form = Nothing
-        Answer(Sub(f)
-                   w = f
-                   f.BeginInvoke(New MethodInvoker(Sub()
-                                                       Try
-                                                           job(f)
-                                                       Catch ex As Exception
-                                                           err = ex
-                                                       End Try
-                                                       f.Close()
-                                                   End Sub))
-               End Sub)
-        click()
-        w.Dispose()
-        If err IsNot Nothing Then Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(err).Throw()
-    End Sub
-
     ''' <summary>The y at which the page shows the text drawn in the font at x (only y itself when given), or -1.</summary>
     Private Shared Function Find(ByVal page As Bitmap, ByVal text As String, ByVal font As Font, ByVal x As Integer, Optional ByVal y As Integer = -1) As Integer
         Dim w As Integer = page.Width, p() As Integer = Px(page)
@@ -200,7 +164,7 @@ Public Class ReportTests
 
     <Fact>
     Public Sub SalePrintsItsPagesAndAPdfComesOut()
-        Dim main As frmMAIN = Start()
+        Dim main As frmMAIN = StartMain()
         Dim pdf As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF")
         Dim before() As String = If(Directory.Exists(pdf), Directory.GetFiles(pdf), {})
         Dim made As String = Nothing
@@ -243,7 +207,7 @@ Public Class ReportTests
 
     <Fact>
     Public Sub EndOfDayShowsTheTotalsOfTheDatesAndCostOfGoodsByQuantity()
-        Dim main As frmMAIN = Start()
+        Dim main As frmMAIN = StartMain()
         Try
             Sales(main)
             Work(Sub() main.mnuREP_ENDOFDAY.PerformClick(),
@@ -276,7 +240,7 @@ Public Class ReportTests
 
     <Fact>
     Public Sub InventoryReportShowsItsRowsAndTotalsByOptionAndFilter()
-        Dim main As frmMAIN = Start()
+        Dim main As frmMAIN = StartMain()
         Try
             Dim n() As Long = Sales(main)
             Work(Sub() main.mnuREP_INVENTORY.PerformClick(),
@@ -328,7 +292,7 @@ Public Class ReportTests
 
     <Fact>
     Public Sub SalesOrderReportShowsLineItemsAndCategoriesWithoutVoidedSales()
-        Dim main As frmMAIN = Start()
+        Dim main As frmMAIN = StartMain()
         Try
             Dim n() As Long = Sales(main)
             Work(Sub() main.mnuBookedSales.PerformClick(),
@@ -362,7 +326,7 @@ Public Class ReportTests
 
     <Fact>
     Public Sub ViewSaleOrderFromTheReportLoadsItOnTheMainScreen()
-        Dim main As frmMAIN = Start()
+        Dim main As frmMAIN = StartMain()
         Try
             Product("B1", "Bat", "Bats", 5, 20)
             Sale(main, "Cash", "B1")
@@ -389,7 +353,7 @@ Public Class ReportTests
 
     <Fact>
     Public Sub ReportGridAndSalesListPreviewAndExportBehindTheDemoCheck()
-        Dim main As frmMAIN = Start()
+        Dim main As frmMAIN = StartMain()
         Dim inv As String = Path.Combine(g_startpath, "inv.csv"), list As String = Path.Combine(g_startpath, "list.csv")
         Dim nf As New Font("Arial Narrow", 14, FontStyle.Bold)
         Try

@@ -329,14 +329,6 @@ Public Class SalesTests
         m.txtFIRSTNAME.Text = first
     End Sub
 
-    ''' <summary>An InputBox answer: types the text and presses OK.</summary>
-    Private Shared Function Typed(ByVal text As String) As Action(Of Form)
-        Return Sub(f)
-                   f.Controls.OfType(Of TextBox)().First().Text = text
-                   Click(f, "OK")
-               End Sub
-    End Function
-
     ''' <summary>
     ''' An answer run from the dialog's own message loop, so that the windows it opens can be
     ''' answered in turn.
