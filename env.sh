@@ -1,10 +1,19 @@
 # Sourced by test.sh and start.sh: an X display (Xvfb with openbox) when none is set, the PDF printer (stand-in for a real printer), and Mono's settings.
 export MONO_IOMAP=all LANG=en_US.UTF-8
-if [ -z "${DISPLAY:-}" ]; then
-  export DISPLAY=:99
-  # A window manager too: without one no window is ever activated, and frmMAIN opens its log-in
-  # dialog on its first Activated event.
-  [ -e /tmp/.X99-lock ] || { Xvfb :99 -screen 0 1280x1024x24 >/dev/null 2>&1 & sleep 2; openbox >/dev/null 2>&1 & sleep 1; }
+if [ -z "${DISPLAY:-}" ] || [ -n "${OWN_DISPLAY:-}" ]; then
+  # Xvfb picks a free display itself and writes its number once it is ready (a stale lock of an
+  # earlier run is no obstacle). A window manager too: without one no window is ever activated,
+  # and frmMAIN opens its log-in dialog on its first Activated event.
+  xnum=$(mktemp)
+  Xvfb -displayfd 3 -screen 0 1280x1024x24 3>"$xnum" >/dev/null 2>&1 &
+  xpid=$!
+  for _ in $(seq 100); do [ -s "$xnum" ] && break; sleep 0.1; done
+  export DISPLAY=:$(head -1 "$xnum")
+  rm -f "$xnum"
+  openbox >/dev/null 2>&1 &
+  wpid=$!
+  trap 'kill $wpid $xpid 2>/dev/null' EXIT
+  sleep 1
 fi
 if ! lpstat -d 2>/dev/null | grep -q PDF; then
   pgrep -x cupsd >/dev/null || cupsd

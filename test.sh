@@ -2,7 +2,7 @@
 # Builds the program and its tests, then runs the tests under Mono on an X display.
 set -u
 cd "$(dirname "$0")"
-. ./env.sh
+OWN_DISPLAY=1 . ./env.sh
 dotnet build tests/Tests.vbproj -nologo -v q || exit 1
 out=$(mktemp)
 mono ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe tests/bin/Debug/net48/Tests.dll -parallel none -noshadow "$@" | tee "$out"
