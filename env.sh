@@ -1,4 +1,4 @@
-# Sourced by test.sh and start.sh: an X display (Xvfb with openbox) when none is set, the PDF printer (stand-in for a real printer), and Mono's settings.
+# Sourced by test.sh and start.sh: an X display of its own (Xvfb with openbox) for the tests or when none is set, the PDF printer (stand-in for a real printer), and Mono's settings.
 export MONO_IOMAP=all LANG=en_US.UTF-8
 if [ -z "${DISPLAY:-}" ] || [ -n "${OWN_DISPLAY:-}" ]; then
   # Xvfb picks a free display itself and writes its number once it is ready (a stale lock of an
@@ -13,7 +13,7 @@ if [ -z "${DISPLAY:-}" ] || [ -n "${OWN_DISPLAY:-}" ]; then
   openbox >/dev/null 2>&1 &
   wpid=$!
   trap 'kill $wpid $xpid 2>/dev/null' EXIT
-  sleep 1
+  sleep 2
 fi
 if ! lpstat -d 2>/dev/null | grep -q PDF; then
   pgrep -x cupsd >/dev/null || cupsd
