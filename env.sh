@@ -7,7 +7,7 @@ if [ -z "${DISPLAY:-}" ] || [ -n "${OWN_DISPLAY:-}" ]; then
   xnum=$(mktemp)
   Xvfb -displayfd 3 -screen 0 1280x1024x24 3>"$xnum" >/dev/null 2>&1 &
   xpid=$!
-  for _ in $(seq 100); do [ -s "$xnum" ] && break; sleep 0.1; done
+  for _ in $(seq 300); do [ -s "$xnum" ] && break; sleep 0.1; done
   export DISPLAY=:$(head -1 "$xnum")
   rm -f "$xnum"
   openbox >/dev/null 2>&1 &
