@@ -8,99 +8,87 @@ Public Class DatabaseTests
     <Fact>
     Public Sub WrongPasswordIsRefusedAndLogOutLocksTheScreen()
         Dim main As frmMAIN = StartMain()
-        Try
-            Dim locked, stayed As Boolean
-            Answer(Sub(f)
-                       locked = Not main.mnuMAINOPTIONS.Enabled
-                       LogIn("admin", "wrong")(f)
-                       stayed = f.Visible AndAlso Not g_loggedon
-                       LogIn("admin", "admin")(f)
-                   End Sub)
-            main.mnuLogOut.PerformClick()
-            Assert.True(locked)
-            Assert.True(stayed)
-            Assert.Contains("The user id or password is wrong. Please try again.", Messages)
-            Assert.True(main.mnuMAINOPTIONS.Enabled)
-            Answer(Press("cmdCANCEL"))
-            main.mnuLogOut.PerformClick()
-            Assert.False(main.mnuMAINOPTIONS.Enabled)
-            Assert.Equal("<Not Logged On>", main.lbluserid_name.Text)
-        Finally
-            main.Dispose()
-        End Try
+        Dim locked, stayed As Boolean
+        Answer(Sub(f)
+                   locked = Not main.mnuMAINOPTIONS.Enabled
+                   LogIn("admin", "wrong")(f)
+                   stayed = f.Visible AndAlso Not g_loggedon
+                   LogIn("admin", "admin")(f)
+               End Sub)
+        main.mnuLogOut.PerformClick()
+        Assert.True(locked)
+        Assert.True(stayed)
+        Assert.Contains("The user id or password is wrong. Please try again.", Messages)
+        Assert.True(main.mnuMAINOPTIONS.Enabled)
+        Answer(Press("cmdCANCEL"))
+        main.mnuLogOut.PerformClick()
+        Assert.False(main.mnuMAINOPTIONS.Enabled)
+        Assert.Equal("<Not Logged On>", main.lbluserid_name.Text)
     End Sub
 
     <Fact>
     Public Sub EditCustomerShowsOnTheMainScreenAndAnUnsavedOneIsRefused()
         Dim main As frmMAIN = StartMain()
-        Try
-            DO_QUERY("INSERT INTO POS_CUSTOMERS (TABLE_ID,CUSTOMER_ID,CUST_LASTNAME,CUST_FIRSTNAME,CUST_CITY,CUST_PHONE) VALUES (7,7,'SMITH','JOHN','AUSTIN','')")
-            Answer(Sub(f)
-                       Dim g As DataGrid = CType(f, frmSELCUST).DataGrid1
-                       Dim dv As DataView = g.DataSource
-                       For i As Integer = 0 To dv.Count - 1
-                           If dv(i)("CUSTOMER_ID") = 7 Then g.CurrentRowIndex = i
-                       Next
-                       Click(f, "cmdSELCUST")
-                   End Sub)
-            main.cmdSELCUST.PerformClick()
-            Assert.Equal("SMITH", main.txtLASTNAME.Text)
-            Dim shown As String = ""
-            Answer(Sub(f)
-                       Dim ed As frmEditCust = f
-                       shown = ed.txtLASTNAME.Text & "/" & ed.txtCITY.Text
-                       ed.txtCITY.Text = "dallas"
-                       ed.txtPHONE.Text = "5125551234"
-                       ed.cmdSAVE.PerformClick()
-                   End Sub)
-            main.mnuEditCustomer.PerformClick()
-            Assert.Equal("SMITH/AUSTIN", shown)
-            Assert.Equal("DALLAS", main.txtCITY.Text)
-            Assert.Equal("(512) 555-1234", main.txtPHONE.Text)
-            Assert.Equal("DALLAS", Rows("SELECT CUST_CITY FROM POS_CUSTOMERS WHERE TABLE_ID=7").Rows(0)(0))
-            Answer(Press("cmdNew"))
-            main.cmdSELCUST.PerformClick()
-            Assert.Equal("-1", main.lblCUSTOMER_ID.Text)
-            Answer(Press("OK"))
-            main.mnuEditCustomer.PerformClick()
-            Assert.Contains("Please save the sale first; the customer can be edited once it has been saved.", Messages)
-        Finally
-            main.Dispose()
-        End Try
+        DO_QUERY("INSERT INTO POS_CUSTOMERS (TABLE_ID,CUSTOMER_ID,CUST_LASTNAME,CUST_FIRSTNAME,CUST_CITY,CUST_PHONE) VALUES (7,7,'SMITH','JOHN','AUSTIN','')")
+        Answer(Sub(f)
+                   Dim g As DataGrid = CType(f, frmSELCUST).DataGrid1
+                   Dim dv As DataView = g.DataSource
+                   For i As Integer = 0 To dv.Count - 1
+                       If dv(i)("CUSTOMER_ID") = 7 Then g.CurrentRowIndex = i
+                   Next
+                   Click(f, "cmdSELCUST")
+               End Sub)
+        main.cmdSELCUST.PerformClick()
+        Assert.Equal("SMITH", main.txtLASTNAME.Text)
+        Dim shown As String = ""
+        Answer(Sub(f)
+                   Dim ed As frmEditCust = f
+                   shown = ed.txtLASTNAME.Text & "/" & ed.txtCITY.Text
+                   ed.txtCITY.Text = "dallas"
+                   ed.txtPHONE.Text = "5125551234"
+                   ed.cmdSAVE.PerformClick()
+               End Sub)
+        main.mnuEditCustomer.PerformClick()
+        Assert.Equal("SMITH/AUSTIN", shown)
+        Assert.Equal("DALLAS", main.txtCITY.Text)
+        Assert.Equal("(512) 555-1234", main.txtPHONE.Text)
+        Assert.Equal("DALLAS", Rows("SELECT CUST_CITY FROM POS_CUSTOMERS WHERE TABLE_ID=7").Rows(0)(0))
+        Answer(Press("cmdNew"))
+        main.cmdSELCUST.PerformClick()
+        Assert.Equal("-1", main.lblCUSTOMER_ID.Text)
+        Answer(Press("OK"))
+        main.mnuEditCustomer.PerformClick()
+        Assert.Contains("Please save the sale first; the customer can be edited once it has been saved.", Messages)
     End Sub
 
     <Fact>
     Public Sub CompanyInfoLogoAndNoLogoComeBackThroughLoadMainCompanyInfo()
         Dim main As frmMAIN = StartMain()
-        Try
-            Dim logo As String = IO.Path.Combine(g_startpath, "logo.png")
-            Using b As New Drawing.Bitmap(40, 30)
-                b.Save(logo)
-            End Using
-            Dim shown As String = ""
-            Answer(Sub(f)
-                       Dim c As frmCOMPINFO = f
-                       c.txtCOMPANYLOGO.Text = logo
-                       c.cmdSAVE.PerformClick()
-                   End Sub)
-            main.mnuCompanyInfo.PerformClick()
-            Assert.Equal(logo, g_main_logo)
-            Assert.False(g_main_nologo)
-            Assert.Equal(58, main.lblMYCOMPANY_NAME.Left)
-            Answer(Sub(f)
-                       Dim c As frmCOMPINFO = f
-                       shown = c.txtCOMPANYLOGO.Text
-                       c.chkNOLOGO.Checked = True
-                       c.cmdSAVE.PerformClick()
-                   End Sub)
-            main.mnuCompanyInfo.PerformClick()
-            Assert.Equal(logo, shown)
-            Assert.True(g_main_nologo)
-            Assert.False(main.PictureBox1.Visible)
-            Assert.Equal("Y", Rows("SELECT NOLOGO FROM POS_SETTINGS").Rows(0)(0))
-        Finally
-            main.Dispose()
-        End Try
+        Dim logo As String = IO.Path.Combine(g_startpath, "logo.png")
+        Using b As New Drawing.Bitmap(40, 30)
+            b.Save(logo)
+        End Using
+        Dim shown As String = ""
+        Answer(Sub(f)
+                   Dim c As frmCOMPINFO = f
+                   c.txtCOMPANYLOGO.Text = logo
+                   c.cmdSAVE.PerformClick()
+               End Sub)
+        main.mnuCompanyInfo.PerformClick()
+        Assert.Equal(logo, g_main_logo)
+        Assert.False(g_main_nologo)
+        Assert.Equal(58, main.lblMYCOMPANY_NAME.Left)
+        Answer(Sub(f)
+                   Dim c As frmCOMPINFO = f
+                   shown = c.txtCOMPANYLOGO.Text
+                   c.chkNOLOGO.Checked = True
+                   c.cmdSAVE.PerformClick()
+               End Sub)
+        main.mnuCompanyInfo.PerformClick()
+        Assert.Equal(logo, shown)
+        Assert.True(g_main_nologo)
+        Assert.False(main.PictureBox1.Visible)
+        Assert.Equal("Y", Rows("SELECT NOLOGO FROM POS_SETTINGS").Rows(0)(0))
     End Sub
 
     ''' <summary>
@@ -146,24 +134,20 @@ Public Class DatabaseTests
     <Fact>
     Public Sub ScanIgnoresCaseLockIsExclusiveAndGiftCardBalance()
         Dim main As frmMAIN = StartMain()
-        Try
-            DO_QUERY("INSERT INTO POS_PRODUCTS (TABLE_ID,PTYPE,INVCTL,TITLE,PRICE,ISDELETED) VALUES (1,'PRODUCT','BALL1','Ball',20,'N')")
-            main.txtUPC_SCAN.Text = "ball1"
-            main.cmdALI.PerformClick()
-            Assert.Equal("Ball", CType(main.DataGrid1.DataSource, DataTable).Rows(0)("DESCRIPTION"))
+        DO_QUERY("INSERT INTO POS_PRODUCTS (TABLE_ID,PTYPE,INVCTL,TITLE,PRICE,ISDELETED) VALUES (1,'PRODUCT','BALL1','Ball',20,'N')")
+        main.txtUPC_SCAN.Text = "ball1"
+        main.cmdALI.PerformClick()
+        Assert.Equal("Ball", CType(main.DataGrid1.DataSource, DataTable).Rows(0)("DESCRIPTION"))
 
-            Assert.True(FLOCK("SAVE_ORDER"))
-            Answer(Press("No"))
-            Assert.False(FLOCK("EDIT_INV"))
-            Assert.Equal("SAVE_ORDER", Rows("SELECT TABLE_LOCK FROM POS_SETTINGS").Rows(0)(0))
-            Assert.True(basMAIN.UNLOCK("SAVE_ORDER"))
-            Assert.True(FLOCK("EDIT_INV"))
+        Assert.True(FLOCK("SAVE_ORDER"))
+        Answer(Press("No"))
+        Assert.False(FLOCK("EDIT_INV"))
+        Assert.Equal("SAVE_ORDER", Rows("SELECT TABLE_LOCK FROM POS_SETTINGS").Rows(0)(0))
+        Assert.True(basMAIN.UNLOCK("SAVE_ORDER"))
+        Assert.True(FLOCK("EDIT_INV"))
 
-            GIFTCARD_ADJUST(1, "GC100", 50, "A", 2, 0)
-            GIFTCARD_ADJUST(1, "gc100", 20.5, "R", 3, 0)
-            Assert.Equal(29.5, GIFTCARD_GETBAL("GC100"), 6)
-        Finally
-            main.Dispose()
-        End Try
+        GIFTCARD_ADJUST(1, "GC100", 50, "A", 2, 0)
+        GIFTCARD_ADJUST(1, "gc100", 20.5, "R", 3, 0)
+        Assert.Equal(29.5, GIFTCARD_GETBAL("GC100"), 6)
     End Sub
 End Class

@@ -7,6 +7,7 @@ Imports System.IO
 ''' through a preview controller; a figure is shown where drawing it alike gives the same pixels.
 ''' </summary>
 Public Class ReportTests
+    Inherits UiTest
     Private Shared ReadOnly Pe As New PrintPageEventArgs(Graphics.FromImage(New Bitmap(1, 1)), Rectangle.Empty, Rectangle.Empty, Nothing)
     Private Shared ReadOnly Reg As New Font("Arial", 15), B16 As New Font("Arial", 15, FontStyle.Bold), B12 As New Font("Arial", 12, FontStyle.Bold)
 
@@ -200,7 +201,6 @@ Public Class ReportTests
             Threading.Thread.Sleep(500)
             Assert.StartsWith("%PDF", File.ReadAllText(made).Substring(0, 4))
         Finally
-            main.Dispose()
             If made IsNot Nothing Then File.Delete(made)
         End Try
     End Sub
@@ -208,147 +208,131 @@ Public Class ReportTests
     <Fact>
     Public Sub EndOfDayShowsTheTotalsOfTheDatesAndCostOfGoodsByQuantity()
         Dim main As frmMAIN = StartMain()
-        Try
-            Sales(main)
-            Work(Sub() main.mnuREP_ENDOFDAY.PerformClick(),
-                 Sub(f)
-                     Dim r As frmREPORT = f
-                     r.chkAllDates.Checked = False
-                     r.dtSELDATE.Value = Today : r.dtSELDATEEND.Value = Today
-                     Dim pg As List(Of Bitmap) = Preview(Sub() r.cmdPREVIEW.PerformClick())
-                     Assert.Equal(1, pg.Count)
-                     Eod(pg(0), Reg, "   Cash: ", "$60.00", "1")
-                     Eod(pg(0), Reg, "   Check: ", "$45.00", "1")
-                     Eod(pg(0), Reg, "    Sub-Total: ", "$105.00")
-                     Eod(pg(0), B16, "Voided Sales Orders: ", "$20.00")
-                     Eod(pg(0), B16, "Cost of Goods: ", "$22.00")
-                     Dim y As Integer = Find(pg(0), "Total # of Sale Orders: ", B16, 75)
-                     Assert.Equal(y, Find(pg(0), "$52.50 Average Sale", B16, 455, y))
-                     r.dtSELDATE.Value = Today.AddDays(-1) : r.dtSELDATEEND.Value = Today.AddDays(-1)
-                     pg = Pages(r.pdEOD_ORDERTOTALS)
-                     Eod(pg(0), Reg, "   Check: ", "$65.00", "1")
-                     Eod(pg(0), B16, "Cost of Goods: ", "$14.00")
-                     r.chkAllDates.Checked = True
-                     pg = Pages(r.pdEOD_ORDERTOTALS)
-                     Eod(pg(0), Reg, "   Check: ", "$110.00", "2")
-                     Eod(pg(0), B16, "Cost of Goods: ", "$36.00")
-                 End Sub)
-        Finally
-            main.Dispose()
-        End Try
+        Sales(main)
+        Work(Sub() main.mnuREP_ENDOFDAY.PerformClick(),
+             Sub(f)
+                 Dim r As frmREPORT = f
+                 r.chkAllDates.Checked = False
+                 r.dtSELDATE.Value = Today : r.dtSELDATEEND.Value = Today
+                 Dim pg As List(Of Bitmap) = Preview(Sub() r.cmdPREVIEW.PerformClick())
+                 Assert.Equal(1, pg.Count)
+                 Eod(pg(0), Reg, "   Cash: ", "$60.00", "1")
+                 Eod(pg(0), Reg, "   Check: ", "$45.00", "1")
+                 Eod(pg(0), Reg, "    Sub-Total: ", "$105.00")
+                 Eod(pg(0), B16, "Voided Sales Orders: ", "$20.00")
+                 Eod(pg(0), B16, "Cost of Goods: ", "$22.00")
+                 Dim y As Integer = Find(pg(0), "Total # of Sale Orders: ", B16, 75)
+                 Assert.Equal(y, Find(pg(0), "$52.50 Average Sale", B16, 455, y))
+                 r.dtSELDATE.Value = Today.AddDays(-1) : r.dtSELDATEEND.Value = Today.AddDays(-1)
+                 pg = Pages(r.pdEOD_ORDERTOTALS)
+                 Eod(pg(0), Reg, "   Check: ", "$65.00", "1")
+                 Eod(pg(0), B16, "Cost of Goods: ", "$14.00")
+                 r.chkAllDates.Checked = True
+                 pg = Pages(r.pdEOD_ORDERTOTALS)
+                 Eod(pg(0), Reg, "   Check: ", "$110.00", "2")
+                 Eod(pg(0), B16, "Cost of Goods: ", "$36.00")
+             End Sub)
     End Sub
 
     <Fact>
     Public Sub InventoryReportShowsItsRowsAndTotalsByOptionAndFilter()
         Dim main As frmMAIN = StartMain()
-        Try
-            Dim n() As Long = Sales(main)
-            Work(Sub() main.mnuREP_INVENTORY.PerformClick(),
-                 Sub(f)
-                     Dim r As frmREPORT = f
-                     r.optNewItem.Checked = True
-                     r.chkAllDates.Checked = True
-                     r.dtSELDATEEND.Value = Today
-                     Dim g As DataTable = Grid(r.cmdDisplayReport)
-                     Assert.Equal({"Ball 7 49 69", "Bat 7 35 45"}, Col(g, "PRODUCT_ITEM", "IN_STOCK", "TOTAL_COST", "PROFIT"))
-                     Dim all As String = "Qty Rec'd: 20 / Qty Sold: 6 / Total Qty: 14 / Amt. Sold: $150.00 / Prof. on Sold: $114.00 / Value: $84.00"
-                     Assert.Equal(all, g.TableName)
-                     r.optTrans.Checked = True
-                     g = Grid(r.cmdDisplayReport)
-                     Assert.Equal({"Sold " & n(3), "Sold " & n(1), "Received 0", "Sold " & n(0), "Received 0"}, Col(g, "SOLD_RECV", "ORDER_NO"))
-                     Assert.Equal(all, g.TableName)
-                     r.optServices.Checked = True
-                     Assert.Equal({"Regrip 15"}, Col(Grid(r.cmdDisplayReport), "PRODUCT_ITEM", "PROFIT"))
-                     r.optPartsMisc.Checked = True
-                     Assert.Equal({"Grip tape"}, Col(Grid(r.cmdDisplayReport), "PRODUCT_ITEM"))
-                     r.optShowProducts.Checked = True
-                     r.chkAllDates.Checked = False
-                     r.dtSELDATE.Value = Today.AddDays(-1) : r.dtSELDATEEND.Value = Today.AddDays(-1)
-                     Assert.Equal({n(3).ToString()}, Col(Grid(r.cmdDisplayReport), "ORDER_NO"))
-                     r.chkAllDates.Checked = True
-                     r.dtSELDATEEND.Value = Today
-                     r.chkReceived.Checked = False
-                     Assert.Equal({"Sold", "Sold", "Sold"}, Col(Grid(r.cmdDisplayReport), "SOLD_RECV"))
-                     r.chkReceived.Checked = True
-                     r.chkCategory.Checked = True
-                     r.lstCategory.SetItemChecked(r.lstCategory.Items.IndexOf("Balls"), True)
-                     Assert.Equal({"Ball", "Ball", "Ball"}, Col(Grid(r.cmdDisplayReport), "PRODUCT_ITEM"))
-                     r.chkCategory.Checked = False
-                     DO_QUERY("UPDATE POS_PRODUCTS SET ISDELETED='Y' WHERE INVCTL='B2'")
-                     Assert.Equal({"Bat", "Bat"}, Col(Grid(r.cmdDisplayReport), "PRODUCT_ITEM"))
-                     r.chkIncludeDeletedOneProduct.Checked = True
-                     r.optNewItem.Checked = True
-                     r.chkInstockReorder.Checked = True
-                     r.cboReorder.Text = "6"
-                     Assert.Empty(Col(Grid(r.cmdDisplayReport), "PRODUCT_ITEM"))
-                     r.cboReorder.Text = "7"
-                     Assert.Equal({"Ball", "Bat"}, Col(Grid(r.cmdDisplayReport), "PRODUCT_ITEM"))
-                     r.chkInstockReorder.Checked = False
-                 End Sub)
-        Finally
-            main.Dispose()
-        End Try
+        Dim n() As Long = Sales(main)
+        Work(Sub() main.mnuREP_INVENTORY.PerformClick(),
+             Sub(f)
+                 Dim r As frmREPORT = f
+                 r.optNewItem.Checked = True
+                 r.chkAllDates.Checked = True
+                 r.dtSELDATEEND.Value = Today
+                 Dim g As DataTable = Grid(r.cmdDisplayReport)
+                 Assert.Equal({"Ball 7 49 69", "Bat 7 35 45"}, Col(g, "PRODUCT_ITEM", "IN_STOCK", "TOTAL_COST", "PROFIT"))
+                 Dim all As String = "Qty Rec'd: 20 / Qty Sold: 6 / Total Qty: 14 / Amt. Sold: $150.00 / Prof. on Sold: $114.00 / Value: $84.00"
+                 Assert.Equal(all, g.TableName)
+                 r.optTrans.Checked = True
+                 g = Grid(r.cmdDisplayReport)
+                 Assert.Equal({"Sold " & n(3), "Sold " & n(1), "Received 0", "Sold " & n(0), "Received 0"}, Col(g, "SOLD_RECV", "ORDER_NO"))
+                 Assert.Equal(all, g.TableName)
+                 r.optServices.Checked = True
+                 Assert.Equal({"Regrip 15"}, Col(Grid(r.cmdDisplayReport), "PRODUCT_ITEM", "PROFIT"))
+                 r.optPartsMisc.Checked = True
+                 Assert.Equal({"Grip tape"}, Col(Grid(r.cmdDisplayReport), "PRODUCT_ITEM"))
+                 r.optShowProducts.Checked = True
+                 r.chkAllDates.Checked = False
+                 r.dtSELDATE.Value = Today.AddDays(-1) : r.dtSELDATEEND.Value = Today.AddDays(-1)
+                 Assert.Equal({n(3).ToString()}, Col(Grid(r.cmdDisplayReport), "ORDER_NO"))
+                 r.chkAllDates.Checked = True
+                 r.dtSELDATEEND.Value = Today
+                 r.chkReceived.Checked = False
+                 Assert.Equal({"Sold", "Sold", "Sold"}, Col(Grid(r.cmdDisplayReport), "SOLD_RECV"))
+                 r.chkReceived.Checked = True
+                 r.chkCategory.Checked = True
+                 r.lstCategory.SetItemChecked(r.lstCategory.Items.IndexOf("Balls"), True)
+                 Assert.Equal({"Ball", "Ball", "Ball"}, Col(Grid(r.cmdDisplayReport), "PRODUCT_ITEM"))
+                 r.chkCategory.Checked = False
+                 DO_QUERY("UPDATE POS_PRODUCTS SET ISDELETED='Y' WHERE INVCTL='B2'")
+                 Assert.Equal({"Bat", "Bat"}, Col(Grid(r.cmdDisplayReport), "PRODUCT_ITEM"))
+                 r.chkIncludeDeletedOneProduct.Checked = True
+                 r.optNewItem.Checked = True
+                 r.chkInstockReorder.Checked = True
+                 r.cboReorder.Text = "6"
+                 Assert.Empty(Col(Grid(r.cmdDisplayReport), "PRODUCT_ITEM"))
+                 r.cboReorder.Text = "7"
+                 Assert.Equal({"Ball", "Bat"}, Col(Grid(r.cmdDisplayReport), "PRODUCT_ITEM"))
+                 r.chkInstockReorder.Checked = False
+             End Sub)
     End Sub
 
     <Fact>
     Public Sub SalesOrderReportShowsLineItemsAndCategoriesWithoutVoidedSales()
         Dim main As frmMAIN = StartMain()
-        Try
-            Dim n() As Long = Sales(main)
-            Work(Sub() main.mnuBookedSales.PerformClick(),
-                 Sub(f)
-                     Dim r As frmREPORT_SALES = f
-                     r.chkAllDates.Checked = True
-                     Dim g As DataTable = Grid(r.txtDisplayReport)
-                     Assert.Equal({n(0), n(1), n(1), n(3), n(3)}.Select(Function(x) CStr(x)), Col(g, "ORDER_NO").OrderBy(Function(x) CLng(x)))
-                     Assert.Equal("Tot. Qty Sold: 8 / Tot. Cost: $36.00 / Amt. Sold: $170.00 / Prof. on Sold: $134.00 /  / ", g.TableName)
-                     r.optProducts.Checked = True
-                     Assert.Equal("Tot. Qty Sold: 6 / Tot. Cost: $36.00 / Amt. Sold: $150.00 / Prof. on Sold: $114.00 /  / ", Grid(r.txtDisplayReport).TableName)
-                     r.optServices.Checked = True
-                     Assert.Equal({"Regrip"}, Col(Grid(r.txtDisplayReport), "PRODUCT_ITEM"))
-                     r.optMisc.Checked = True
-                     Assert.Equal({"Grip tape"}, Col(Grid(r.txtDisplayReport), "PRODUCT_ITEM"))
-                     r.optAll.Checked = True
-                     r.chkAllDates.Checked = False
-                     r.dtSELDATE.Value = Today.AddDays(-1) : r.dtSELDATEEND.Value = Today.AddDays(-1)
-                     Assert.Equal({"Ball", "Grip tape"}, Col(Grid(r.txtDisplayReport), "PRODUCT_ITEM").OrderBy(Function(x) x))
-                     r.chkAllDates.Checked = True
-                     r.optByCategory.Checked = True
-                     g = Grid(r.txtDisplayReport)
-                     Assert.Equal({"-------- 2 20", "Balls 3 90", "Bats 3 60"}, Col(g, "CATEGORY", "QUANTITY", "OUR_PRICE").OrderBy(Function(x) x))
-                     Assert.Equal("Total Qty Sold: 8 / Total Cost: $36.00 / Amt. Sold: $170.00 / Profit on Sold: $134.00 /  / ", g.TableName)
-                     r.optByLineItem.Checked = True
-                 End Sub)
-        Finally
-            main.Dispose()
-        End Try
+        Dim n() As Long = Sales(main)
+        Work(Sub() main.mnuBookedSales.PerformClick(),
+             Sub(f)
+                 Dim r As frmREPORT_SALES = f
+                 r.chkAllDates.Checked = True
+                 Dim g As DataTable = Grid(r.txtDisplayReport)
+                 Assert.Equal({n(0), n(1), n(1), n(3), n(3)}.Select(Function(x) CStr(x)), Col(g, "ORDER_NO").OrderBy(Function(x) CLng(x)))
+                 Assert.Equal("Tot. Qty Sold: 8 / Tot. Cost: $36.00 / Amt. Sold: $170.00 / Prof. on Sold: $134.00 /  / ", g.TableName)
+                 r.optProducts.Checked = True
+                 Assert.Equal("Tot. Qty Sold: 6 / Tot. Cost: $36.00 / Amt. Sold: $150.00 / Prof. on Sold: $114.00 /  / ", Grid(r.txtDisplayReport).TableName)
+                 r.optServices.Checked = True
+                 Assert.Equal({"Regrip"}, Col(Grid(r.txtDisplayReport), "PRODUCT_ITEM"))
+                 r.optMisc.Checked = True
+                 Assert.Equal({"Grip tape"}, Col(Grid(r.txtDisplayReport), "PRODUCT_ITEM"))
+                 r.optAll.Checked = True
+                 r.chkAllDates.Checked = False
+                 r.dtSELDATE.Value = Today.AddDays(-1) : r.dtSELDATEEND.Value = Today.AddDays(-1)
+                 Assert.Equal({"Ball", "Grip tape"}, Col(Grid(r.txtDisplayReport), "PRODUCT_ITEM").OrderBy(Function(x) x))
+                 r.chkAllDates.Checked = True
+                 r.optByCategory.Checked = True
+                 g = Grid(r.txtDisplayReport)
+                 Assert.Equal({"-------- 2 20", "Balls 3 90", "Bats 3 60"}, Col(g, "CATEGORY", "QUANTITY", "OUR_PRICE").OrderBy(Function(x) x))
+                 Assert.Equal("Total Qty Sold: 8 / Total Cost: $36.00 / Amt. Sold: $170.00 / Profit on Sold: $134.00 /  / ", g.TableName)
+                 r.optByLineItem.Checked = True
+             End Sub)
     End Sub
 
     <Fact>
     Public Sub ViewSaleOrderFromTheReportLoadsItOnTheMainScreen()
         Dim main As frmMAIN = StartMain()
-        Try
-            Product("B1", "Bat", "Bats", 5, 20)
-            Sale(main, "Cash", "B1")
-            Dim n As Long = Sale(main, "Cash", "B1 B1")
-            main.mnuNewOrder.PerformClick()
-            Work(Sub() main.mnuBookedSales.PerformClick(),
-                 Sub(f)
-                     Dim r As frmREPORT_SALES = f
-                     r.chkAllDates.Checked = True
-                     Work(Sub() r.txtDisplayReport.PerformClick(),
-                          Sub(gf)
-                              Dim g As frmReportGrid = gf
-                              g.DataGrid1.CurrentRowIndex = Array.IndexOf(Col(CType(g.DataGrid1.DataSource, DataView).Table, "ORDER_NO"), CStr(n))
-                              g.cmdvieworder.PerformClick()
-                          End Sub)
-                     Assert.False(r.Visible)
-                 End Sub)
-            Assert.Equal(CStr(n), main.lblORDER_NO.Text)
-            Assert.Equal("$40.00", main.lblTOTAL.Text)
-        Finally
-            main.Dispose()
-        End Try
+        Product("B1", "Bat", "Bats", 5, 20)
+        Sale(main, "Cash", "B1")
+        Dim n As Long = Sale(main, "Cash", "B1 B1")
+        main.mnuNewOrder.PerformClick()
+        Work(Sub() main.mnuBookedSales.PerformClick(),
+             Sub(f)
+                 Dim r As frmREPORT_SALES = f
+                 r.chkAllDates.Checked = True
+                 Work(Sub() r.txtDisplayReport.PerformClick(),
+                      Sub(gf)
+                          Dim g As frmReportGrid = gf
+                          g.DataGrid1.CurrentRowIndex = Array.IndexOf(Col(CType(g.DataGrid1.DataSource, DataView).Table, "ORDER_NO"), CStr(n))
+                          g.cmdvieworder.PerformClick()
+                      End Sub)
+                 Assert.False(r.Visible)
+             End Sub)
+        Assert.Equal(CStr(n), main.lblORDER_NO.Text)
+        Assert.Equal("$40.00", main.lblTOTAL.Text)
     End Sub
 
     <Fact>
@@ -356,57 +340,52 @@ Public Class ReportTests
         Dim main As frmMAIN = StartMain()
         Dim inv As String = Path.Combine(g_startpath, "inv.csv"), list As String = Path.Combine(g_startpath, "list.csv")
         Dim nf As New Font("Arial Narrow", 14, FontStyle.Bold)
-        Try
-            Sales(main)
-            Work(Sub() main.mnuREP_INVENTORY.PerformClick(),
-                 Sub(f)
-                     Dim r As frmREPORT = f
-                     r.optShowProducts.Checked = True : r.optNewItem.Checked = True
-                     r.chkAllDates.Checked = True : r.dtSELDATEEND.Value = Today
-                     r.chkHideCostProfit.Checked = True
-                     Work(Sub() r.cmdDisplayReport.PerformClick(),
-                          Sub(gf)
-                              Dim g As frmReportGrid = gf
-                              g.cmdPreview.PerformClick() : g.cmdPrint.PerformClick() : g.cmdExport.PerformClick()
-                              Assert.Equal(Enumerable.Repeat("Feature not available in this demo version!", 3), Messages.Skip(Messages.Count - 3))
-                              demoversion = False
-                              Dim pg As List(Of Bitmap) = Preview(Sub() g.cmdPreview.PerformClick())
-                              Assert.Equal(1, pg.Count)
-                              Assert.True(g.pdDOCUMENT.DefaultPageSettings.Landscape)
-                              Dim line As String = "Qty Rec'd: 20       Qty Sold: 6       Total Qty: 14       Amt. Sold: $150.00       Prof. on Sold: $114.00       Value: $84.00"
-                              Assert.Equal(mycurrenty, Find(pg(0), line, nf, print_field_pos(1), mycurrenty))
-                              Dim f10 As New Font("Arial Narrow", 10), y As Integer = 85 + f10.Height
-                              Assert.Equal(y, Find(pg(0), Format(Today, "d"), f10, print_field_pos(9), y))
-                              Answer(SaveAs(inv))
-                              g.cmdExport.PerformClick()
-                          End Sub)
-                     r.chkHideCostProfit.Checked = False
-                 End Sub)
-            Dim lines() As String = File.ReadAllLines(inv)
-            Assert.Equal({"""Product Item"",""Manufacturer"",""UPC Scan"",""Qty"",""Sold/Recv"",""R/L"",""Disc"",""Our Price"",""First Added"",""User"",", ",,,,,,,,,,", ""}, {lines(0), lines(3), lines(4)})
-            Assert.StartsWith("""Ball"",""Acme"",""B2"",""7"",", lines(1))
-            Work(Sub() main.mnuGETORDER.PerformClick(),
-                 Sub(f)
-                     Dim l As frmSELORDER = f
-                     l.chkAllDates.Checked = True
-                     l.cmdGo2.PerformClick()
-                     l.cmdPreview.PerformClick()
-                     Assert.Equal("Feature not available in this demo version!", Messages.Last())
-                     demoversion = False
-                     Dim pg As List(Of Bitmap) = Preview(Sub() l.cmdPreview.PerformClick())
-                     Assert.Equal(1, pg.Count)
-                     Dim y As Integer = Find(pg(0), "TOTALS ------------------------------------------>     ", nf, 30)
-                     Assert.Equal(y, Find(pg(0), "$170.00", nf, RJ(Pe, "$170.00", nf, 732), y))
-                     Answer(SaveAs(list))
-                     l.cmdEXPORT.PerformClick()
-                 End Sub)
-            lines = File.ReadAllLines(list)
-            Assert.Equal(7, lines.Length)
-            Assert.Contains("""** VOID **""", lines(3))
-            Assert.Equal({"Inventory Report Exported To: " & inv, "Sales Orders Exported To: " & list}, Messages.Where(Function(m) m.Contains("Exported")))
-        Finally
-            demoversion = True
-            main.Dispose()
-        End Try
+        Sales(main)
+        Work(Sub() main.mnuREP_INVENTORY.PerformClick(),
+             Sub(f)
+                 Dim r As frmREPORT = f
+                 r.optShowProducts.Checked = True : r.optNewItem.Checked = True
+                 r.chkAllDates.Checked = True : r.dtSELDATEEND.Value = Today
+                 r.chkHideCostProfit.Checked = True
+                 Work(Sub() r.cmdDisplayReport.PerformClick(),
+                      Sub(gf)
+                          Dim g As frmReportGrid = gf
+                          g.cmdPreview.PerformClick() : g.cmdPrint.PerformClick() : g.cmdExport.PerformClick()
+                          Assert.Equal(Enumerable.Repeat("Feature not available in this demo version!", 3), Messages.Skip(Messages.Count - 3))
+                          demoversion = False
+                          Dim pg As List(Of Bitmap) = Preview(Sub() g.cmdPreview.PerformClick())
+                          Assert.Equal(1, pg.Count)
+                          Assert.True(g.pdDOCUMENT.DefaultPageSettings.Landscape)
+                          Dim line As String = "Qty Rec'd: 20       Qty Sold: 6       Total Qty: 14       Amt. Sold: $150.00       Prof. on Sold: $114.00       Value: $84.00"
+                          Assert.Equal(mycurrenty, Find(pg(0), line, nf, print_field_pos(1), mycurrenty))
+                          Dim f10 As New Font("Arial Narrow", 10), y As Integer = 85 + f10.Height
+                          Assert.Equal(y, Find(pg(0), Format(Today, "d"), f10, print_field_pos(9), y))
+                          Answer(SaveAs(inv))
+                          g.cmdExport.PerformClick()
+                      End Sub)
+                 r.chkHideCostProfit.Checked = False
+             End Sub)
+        Dim lines() As String = File.ReadAllLines(inv)
+        Assert.Equal({"""Product Item"",""Manufacturer"",""UPC Scan"",""Qty"",""Sold/Recv"",""R/L"",""Disc"",""Our Price"",""First Added"",""User"",", ",,,,,,,,,,", ""}, {lines(0), lines(3), lines(4)})
+        Assert.StartsWith("""Ball"",""Acme"",""B2"",""7"",", lines(1))
+        Work(Sub() main.mnuGETORDER.PerformClick(),
+             Sub(f)
+                 Dim l As frmSELORDER = f
+                 l.chkAllDates.Checked = True
+                 l.cmdGo2.PerformClick()
+                 l.cmdPreview.PerformClick()
+                 Assert.Equal("Feature not available in this demo version!", Messages.Last())
+                 demoversion = False
+                 Dim pg As List(Of Bitmap) = Preview(Sub() l.cmdPreview.PerformClick())
+                 Assert.Equal(1, pg.Count)
+                 Dim y As Integer = Find(pg(0), "TOTALS ------------------------------------------>     ", nf, 30)
+                 Assert.Equal(y, Find(pg(0), "$170.00", nf, RJ(Pe, "$170.00", nf, 732), y))
+                 Answer(SaveAs(list))
+                 l.cmdEXPORT.PerformClick()
+             End Sub)
+        lines = File.ReadAllLines(list)
+        Assert.Equal(7, lines.Length)
+        Assert.Contains("""** VOID **""", lines(3))
+        Assert.Equal({"Inventory Report Exported To: " & inv, "Sales Orders Exported To: " & list}, Messages.Where(Function(m) m.Contains("Exported")))
     End Sub
 End Class
