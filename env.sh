@@ -1,5 +1,7 @@
 # Sourced by test.sh and start.sh: an X display of its own (Xvfb with openbox) for the tests or when none is set, the PDF printer (stand-in for a real printer), and Mono's settings.
 export MONO_IOMAP=all LANG=en_US.UTF-8
+# Faces that measure as the forms were designed with (see fonts.conf).
+export FONTCONFIG_FILE="$PWD/fonts.conf"
 if [ -z "${DISPLAY:-}" ] || [ -n "${OWN_DISPLAY:-}" ]; then
   # Xvfb picks a free display itself and writes its number once it is ready (a stale lock of an
   # earlier run is no obstacle). A window manager too: without one no window is ever activated,
