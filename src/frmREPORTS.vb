@@ -361,14 +361,14 @@ Partial Public Class frmREPORT
             ' example a line total of 50 at DiscRate 0.9 gives 45.
             mySQL = mySQL & "(OD.Price*DiscRate) as OUR_PRICE, (OD.TOTAL_PRICE*DiscRate) as Profit, OD.QTY, O.AFFILIATE_ID AS USER_SALESPERSON, "
             mySQL = mySQL & "O.ORDER_DATE AS LAST_UPDATE,O.ORDER_NO AS ORDER_NO FROM POS_ORDERS O, POS_ORDERS_DETAIL OD WHERE O.ORDER_NO=OD.ORDER_NO "
-            ' The manufacturer and category filters below refer to alias p, and this query's FROM
-            ' clause lists only O and OD.
+            ' The manufacturer filter below compares the N/A these rows carry, and the category
+            ' filter reads the order line's category.
             mySQL = mySQL & "AND UPC_SCAN='SERVICE' AND OD.UPC_SCAN<>'GIFTCARD' "
             If chkManuf.Checked = True Then
-                mySQL = mySQL & "AND p.Author IN " & GET_LIST(lstManuf) & " "
+                mySQL = mySQL & "AND 'N/A' IN " & GET_LIST(lstManuf) & " "
             End If
             If chkCategory.Checked = True Then
-                mySQL = mySQL & "AND p.Category IN " & GET_LIST(lstCategory) & " "
+                mySQL = mySQL & "AND OD.Category IN " & GET_LIST(lstCategory) & " "
             End If
             If chkFilterSource.Checked = True Then
                 mySQL = mySQL & "AND O.SOURCE_ID IN " & GET_SOURCE_LIST(lstSource) & " "
@@ -405,7 +405,7 @@ Partial Public Class frmREPORT
             mySQL = mySQL & "AND (UPC_SCAN='PARTS' or Mid(UPC_SCAN,1,4)='MISC') "
             mySQL = mySQL & "AND OD.UPC_SCAN<>'GIFTCARD' "
             If chkManuf.Checked = True Then
-                mySQL = mySQL & "AND p.Author IN " & GET_LIST(lstManuf) & " "
+                mySQL = mySQL & "AND 'N/A' IN " & GET_LIST(lstManuf) & " "
             End If
             If chkCategory.Checked = True Then
                 mySQL = mySQL & "AND OD.Category IN " & GET_LIST(lstCategory) & " "

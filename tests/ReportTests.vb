@@ -256,6 +256,13 @@ Public Class ReportTests
                  Assert.Equal({"Regrip 15"}, Col(Grid(r.cmdDisplayReport), "PRODUCT_ITEM", "PROFIT"))
                  r.optPartsMisc.Checked = True
                  Assert.Equal({"Grip tape"}, Col(Grid(r.cmdDisplayReport), "PRODUCT_ITEM"))
+                 r.chkManuf.Checked = True : r.lstManuf.SetItemChecked(0, True)
+                 Assert.Empty(Col(Grid(r.cmdDisplayReport), "PRODUCT_ITEM"))
+                 r.optServices.Checked = True
+                 Assert.Empty(Col(Grid(r.cmdDisplayReport), "PRODUCT_ITEM"))
+                 r.chkManuf.Checked = False : r.chkCategory.Checked = True
+                 Assert.Empty(Col(Grid(r.cmdDisplayReport), "PRODUCT_ITEM"))
+                 r.chkCategory.Checked = False
                  r.optShowProducts.Checked = True
                  r.chkAllDates.Checked = False
                  r.dtSELDATE.Value = Today.AddDays(-1) : r.dtSELDATEEND.Value = Today.AddDays(-1)
