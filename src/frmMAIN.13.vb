@@ -425,6 +425,7 @@ Handles mnuLogIn.Click
         pfrm.ShowDialog()
         ' Re-applies menu rights after the dialog, whichever way the login went.
         LOG_IN_OUT_USER()
+        NEW_ORDER(-1)
     End Sub
     ''' <summary>
     ''' First turns every guarded control on or off by login state alone. Then, for a logged-in

@@ -24,6 +24,9 @@ Public Class DatabaseTests
         main.mnuLogOut.PerformClick()
         Assert.False(main.mnuMAINOPTIONS.Enabled)
         Assert.Equal("<Not Logged On>", main.lbluserid_name.Text)
+        Answer(LogIn("admin", "admin"))
+        main.mnuLogIn.PerformClick()
+        Assert.Equal("ADMIN / Administrator", main.lbluserid_name.Text)
     End Sub
 
     <Fact>
