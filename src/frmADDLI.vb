@@ -62,8 +62,8 @@ Public Class frmADDLI
     End Sub
 
     ''' <summary>
-    ''' Precondition: txtPRICE, txtRET_PRICE and txtQty must hold numeric text once the "$" signs
-    ''' are stripped, because CDbl and CLng below convert them unguarded.
+    ''' Precondition: txtPRICE, txtRET_PRICE, txtDISC_RATE, txtCOST and txtQty must hold numeric
+    ''' text once the "$" signs are stripped, because CDbl and CLng below convert them unguarded.
     ''' </summary>
     Private Sub frmADDLI_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Activated
         If beginform = True Then
@@ -106,6 +106,8 @@ Public Class frmADDLI
         g_description = txtDESCRIPTION.Text
         g_price = CDbl(txtPRICE.Text)
         g_ret_price = CDbl(txtRET_PRICE.Text)
+        g_discrate = CDbl(txtDISC_RATE.Text)
+        g_cost = CDbl(txtCOST.Text)
         g_qty = CLng(txtQty.Text)
 
     End Sub

@@ -73,6 +73,10 @@ Public Class SalesTests
         Key(m, Keys.Right)
         Assert.Equal("111 BALL 20.00 111x3=27 222x1=10", seen & " " & Lines(m))
         Assert.Equal("$37.00 $0.00 $0.00 $0.00 $37.00", Totals(m))
+        Key(m, Keys.Down)
+        Answer(Later(Sub(f) CType(f, frmADDLI).cmdCLOSE.PerformClick()))
+        Key(m, Keys.Right)
+        Assert.Equal("111x3=27 222x1=10", Lines(m))
     End Sub
 
     <Fact>
