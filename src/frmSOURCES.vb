@@ -134,11 +134,13 @@ Public Class frmSOURCES
         If usedb = "ACCESS" Then
             ' If FLOCK returns False, nothing is written and the pending changes stay in dt.
             If FLOCK("SAVE_SOURCE") = False Then Exit Sub
+            ' No row is written before the update below, so the new rows take consecutive ids
+            ' from one SQL_GET_NEWID, read while the lock is held.
+            Dim newid As Long = SQL_GET_NEWID("POS_SOURCE", "SOURCE_ID", usedb, "")
             For Each dr In dt.Rows
                 If dr.RowState = DataRowState.Added Then
-                    ' Each new row gets its id from SQL_GET_NEWID while the lock is held, before
-                    ' any row is written.
-                    dr.Item("SOURCE_ID") = SQL_GET_NEWID("POS_SOURCE", "SOURCE_ID", usedb, "")
+                    dr.Item("SOURCE_ID") = newid
+                    newid += 1
                 End If
             Next
             da.SelectCommand.Connection.ConnectionString = mdbconn

@@ -195,12 +195,13 @@ Public Class SalesTests
                          s.DataGrid1.CurrentRowIndex = 2 : s.cmdDel.PerformClick()
                          s.DataGrid1.CurrentRowIndex = 1 : Answer(Typed("Web")) : s.cmdRen.PerformClick()
                          s.DataGrid1.CurrentRowIndex = 0 : s.cmdDel.PerformClick()
+                         Answer(Typed("Mail")) : s.cmdAdd.PerformClick()
                          s.cmdSave.PerformClick() : s.cmdClose.PerformClick()
                      End Sub))
         m.cmdAddSource.PerformClick()
         Assert.Equal({"Cannot delete source, source assigned to sale #1", "Changes Saved!"}, Messages.Skip(1))
-        Assert.Equal("1 Store 2 Web", Q("SELECT SOURCE_ID,SOURCE_NAME FROM POS_SOURCE ORDER BY SOURCE_ID"))
-        Assert.Equal("<Select> Store Web", String.Join(" ", m.txtSource_Name.Items.Cast(Of Object)))
+        Assert.Equal("1 Store 2 Web 3 Mail", Q("SELECT SOURCE_ID,SOURCE_NAME FROM POS_SOURCE ORDER BY SOURCE_ID"))
+        Assert.Equal("<Select> Mail Store Web", String.Join(" ", m.txtSource_Name.Items.Cast(Of Object)))
     End Sub
 
     <Fact>
