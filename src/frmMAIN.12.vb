@@ -125,7 +125,7 @@ Partial Public Class frmMAIN
 
         'CITY ADDR
         e.Graphics.DrawString("City:", font_main, Brushes.Black, x_pos, y_pos)
-        e.Graphics.DrawString(txtCITY.Text & ", " & txtSTATE.Text & txtZIP.Text, font_main, Brushes.Black, x_pos2, y_pos)
+        e.Graphics.DrawString(txtCITY.Text & ", " & txtSTATE.Text & " " & txtZIP.Text, font_main, Brushes.Black, x_pos2, y_pos)
         y_pos = y_pos + font.Height
 
         'PHONE
