@@ -258,14 +258,15 @@ Public Class frmSELCUST
         Dim lastname As String = Replace(txtlastname.Text, "'", "''")
         Dim firstname As String = ""
         Dim intPos As Long = InStr(lastname, ",")
+        ' Mono's grid throws from Focus when the filtered view is empty, so it takes the focus only when rows match.
         If intPos > 0 Then
             firstname = Trim(Mid(lastname, intPos + 1, Len(lastname)))
             lastname = Trim(Mid(lastname, 1, intPos - 1))
             dt.DefaultView.RowFilter = "CUST_LASTNAME LIKE '" & lastname & "*' AND CUST_FIRSTNAME LIKE '" & firstname & "*'"
-            DataGrid1.Focus()
+            If dt.DefaultView.Count > 0 Then DataGrid1.Focus()
         Else
             dt.DefaultView.RowFilter = "CUST_LASTNAME LIKE '" & lastname & "*'"
-            DataGrid1.Focus()
+            If dt.DefaultView.Count > 0 Then DataGrid1.Focus()
         End If
     End Sub
     ''' <summary>

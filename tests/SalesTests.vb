@@ -100,6 +100,21 @@ Public Class SalesTests
     End Sub
 
     <Fact>
+    Public Sub ACustomerFilterThatMatchesNobodyLeavesTheDialogOpen()
+        Dim m As frmMAIN = StartMain()
+        Dim count As Integer = -1
+        Answer(Later(Sub(f)
+                         Dim s As frmSELCUST = f
+                         s.txtlastname.Focus() ' as a click in the Name box
+                         TypeKeys(f, "X" & vbCr)
+                         count = f.BindingContext(s.DataGrid1.DataSource).Count
+                         TypeKeys(f, ChrW(27))
+                     End Sub))
+        m.cmdSELCUST.PerformClick()
+        Assert.Equal("0 CANCEL", count & " " & g_option & String.Join(" ", Messages))
+    End Sub
+
+    <Fact>
     Public Sub ReopenASavedSale()
         Dim m As frmMAIN = StartMain()
         Product("111", "BALL", 20) : Product("222", "SHOE", 10)
