@@ -834,8 +834,8 @@ Public Class frmReportGrid
     Private Sub cmdvieworder_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdvieworder.Click
         Dim rowindex As Integer
         rowindex = DataGrid1.CurrentRowIndex
-        ' The index is -1 when the grid has no current row, such as for an empty report.
-        If rowindex < 0 Then Exit Sub
+        ' The index is -1 when the grid has no current row; on an empty report Mono's grid gives 0.
+        If rowindex < 0 Or dt.DefaultView.Count = 0 Then Exit Sub
         If lblREPNAME.Text <> "BOOKED_SALES" Then
             g_get_order = CLng(dt.DefaultView.Item(rowindex).Item("ORDER_NO"))
             If g_get_order > 0 Then

@@ -345,6 +345,19 @@ Public Class ReportTests
     End Sub
 
     <Fact>
+    Public Sub ViewSaleOrderOnAnEmptyReportKeepsTheGridOpen()
+        Dim main As frmMAIN = StartMain()
+        Work(Sub() main.mnuBookedSales.PerformClick(),
+             Sub(f)
+                 Work(Sub() CType(f, frmREPORT_SALES).txtDisplayReport.PerformClick(),
+                      Sub(g)
+                          CType(g, frmReportGrid).cmdvieworder.PerformClick()
+                          Assert.True(g.Visible)
+                      End Sub)
+             End Sub)
+    End Sub
+
+    <Fact>
     Public Sub ReportGridAndSalesListPreviewAndExportBehindTheDemoCheck()
         Dim main As frmMAIN = StartMain()
         Dim inv As String = Path.Combine(g_startpath, "inv.csv"), list As String = Path.Combine(g_startpath, "list.csv")
