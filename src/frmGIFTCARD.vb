@@ -79,6 +79,8 @@ Public Class frmGIFTCARD
     Private Sub load_history_details()
         Dim ssql As Object
         ssql = "select * from pos_giftcards where barcode='" & txtBARCODE.Text.Replace("'", "''") & "' and (isdeleted is null or isdeleted<>'Y') order by datetimestamp"
+        ' Unbound while it refills, or Mono's grid throws on the emptied table and shows no rows.
+        DataGrid1.DataSource = Nothing
         SQL_DATATABLE(dtgc, ssql, usedb, "")
 
         Dim dr As DataRow

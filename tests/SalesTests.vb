@@ -190,7 +190,7 @@ Public Class SalesTests
         Dim seen As String = ""
         Answer(Later(Sub(f)
                          Dim g As frmGIFTCARD = f
-                         seen = g.lblbalance.Text & " " & CType(g.DataGrid1.DataSource, DataView).Count
+                         seen = g.lblbalance.Text & " " & g.DataGrid1.VisibleRowCount
                          g.DataGrid1.CurrentRowIndex = 0
                          Raise(CType(g.DataGrid1.TableStyles(0).GridColumnStyles(0), DataGridTextBoxColumn).TextBox, "OnClick", EventArgs.Empty)
                      End Sub))
