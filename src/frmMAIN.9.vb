@@ -381,7 +381,8 @@ end_here:
 
 
     Private Sub DataGrid1_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles DataGrid1.Enter
-        txtUPC_SCAN.Focus()
+        ' Once the focus has moved: Mono's grid raises Enter before it puts the focus in the cell it edits, on every move of its current row.
+        BeginInvoke(New MethodInvoker(AddressOf txtUPC_SCAN.Focus))
     End Sub
 
     Private Sub mnuSAVE_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuSAVE.Click

@@ -29,6 +29,15 @@ Public Class SalesTests
     End Sub
 
     <Fact>
+    Public Sub CodesTypedOneAfterAnotherAllLandInTheCart()
+        Dim m As frmMAIN = StartMain()
+        Product("111", "BALL", 20) : Product("222", "SHOE", 10)
+        m.txtUPC_SCAN.Focus()
+        Keyboard("111" & vbCr & "222" & vbCr & "111" & vbCr)
+        Assert.Equal("111x2=40 222x1=10 True", Lines(m) & " " & m.txtUPC_SCAN.Focused)
+    End Sub
+
+    <Fact>
     Public Sub UnknownCodeBecomesANewProduct()
         Dim m As frmMAIN = StartMain()
         Answer(Later(Sub(f)
@@ -372,6 +381,25 @@ Public Class SalesTests
         For Each ch As Char In text
             Dim code As Integer = If(ch = ","c, 188, AscW(ch))
             process.Invoke(f, {Message.Create(f.Handle, &H100, New IntPtr(code), IntPtr.Zero), CType(code, Keys)})
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Keys as the keyboard sends them: each goes as key messages to the control that has the focus
+    ''' at that moment, through the form's key handling first (where Enter presses the accept button).
+    ''' </summary>
+    Private Shared Sub Keyboard(ByVal text As String)
+        Dim xplat As Type = GetType(Control).Assembly.GetType("System.Windows.Forms.XplatUI")
+        Dim msg As Type = xplat.Assembly.GetType("System.Windows.Forms.Msg")
+        Dim send As MethodInfo = xplat.GetMethod("SendMessage", BindingFlags.NonPublic Or BindingFlags.Static, Nothing, {GetType(IntPtr), msg, GetType(IntPtr), GetType(IntPtr)}, Nothing)
+        For Each ch As Char In text
+            Dim focus As IntPtr = xplat.GetMethod("GetFocus", BindingFlags.NonPublic Or BindingFlags.Static).Invoke(Nothing, Nothing)
+            If Control.FromHandle(focus).PreProcessControlMessage(Message.Create(focus, &H100, New IntPtr(AscW(ch)), IntPtr.Zero)) <> PreProcessControlState.MessageProcessed Then
+                For Each m As Integer In {&H100, &H102, &H101} ' key down, character, key up
+                    send.Invoke(Nothing, {focus, [Enum].ToObject(msg, m), New IntPtr(AscW(ch)), IntPtr.Zero})
+                Next
+            End If
+            Application.DoEvents()
         Next
     End Sub
 
