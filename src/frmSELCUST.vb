@@ -258,16 +258,17 @@ Public Class frmSELCUST
         Dim lastname As String = Replace(txtlastname.Text, "'", "''")
         Dim firstname As String = ""
         Dim intPos As Long = InStr(lastname, ",")
-        ' Mono's grid throws from Focus when the filtered view is empty, so it takes the focus only when rows match.
+        ' Unbound while the filter changes and focused only on rows: Mono's grid throws from Edit on no rows and on rows coming back.
+        DataGrid1.DataSource = Nothing
         If intPos > 0 Then
             firstname = Trim(Mid(lastname, intPos + 1, Len(lastname)))
             lastname = Trim(Mid(lastname, 1, intPos - 1))
             dt.DefaultView.RowFilter = "CUST_LASTNAME LIKE '" & lastname & "*' AND CUST_FIRSTNAME LIKE '" & firstname & "*'"
-            If dt.DefaultView.Count > 0 Then DataGrid1.Focus()
         Else
             dt.DefaultView.RowFilter = "CUST_LASTNAME LIKE '" & lastname & "*'"
-            If dt.DefaultView.Count > 0 Then DataGrid1.Focus()
         End If
+        DataGrid1.DataSource = dt.DefaultView
+        If dt.DefaultView.Count > 0 Then DataGrid1.Focus()
     End Sub
     ''' <summary>
     ''' Reads the source and ID from the view row under the grid's current row, so it honours the

@@ -111,16 +111,18 @@ Public Class SalesTests
     <Fact>
     Public Sub ACustomerFilterThatMatchesNobodyLeavesTheDialogOpen()
         Dim m As frmMAIN = StartMain()
-        Dim count As Integer = -1
+        Dim counts As String = ""
         Answer(Later(Sub(f)
                          Dim s As frmSELCUST = f
                          s.txtlastname.Focus() ' as a click in the Name box
                          TypeKeys(f, "X" & vbCr)
-                         count = f.BindingContext(s.DataGrid1.DataSource).Count
+                         counts = f.BindingContext(s.DataGrid1.DataSource).Count
+                         TypeKeys(f, ChrW(8))
+                         counts &= " " & f.BindingContext(s.DataGrid1.DataSource).Count
                          TypeKeys(f, ChrW(27))
                      End Sub))
         m.cmdSELCUST.PerformClick()
-        Assert.Equal("0 CANCEL", count & " " & g_option & String.Join(" ", Messages))
+        Assert.Equal("0 1 CANCEL", counts & " " & g_option & String.Join(" ", Messages))
     End Sub
 
     <Fact>
