@@ -394,8 +394,9 @@ Public Class SalesTests
         Dim xplat As Type = GetType(Control).Assembly.GetType("System.Windows.Forms.XplatUI")
         Dim msg As Type = xplat.Assembly.GetType("System.Windows.Forms.Msg")
         Dim send As MethodInfo = xplat.GetMethod("SendMessage", BindingFlags.NonPublic Or BindingFlags.Static, Nothing, {GetType(IntPtr), msg, GetType(IntPtr), GetType(IntPtr)}, Nothing)
+        Dim getFocus As MethodInfo = xplat.GetMethod("GetFocus", BindingFlags.NonPublic Or BindingFlags.Static)
         For Each ch As Char In text
-            Dim focus As IntPtr = xplat.GetMethod("GetFocus", BindingFlags.NonPublic Or BindingFlags.Static).Invoke(Nothing, Nothing)
+            Dim focus As IntPtr = getFocus.Invoke(Nothing, Nothing)
             If Control.FromHandle(focus).PreProcessControlMessage(Message.Create(focus, &H100, New IntPtr(AscW(ch)), IntPtr.Zero)) <> PreProcessControlState.MessageProcessed Then
                 For Each m As Integer In {&H100, &H102, &H101} ' key down, character, key up
                     send.Invoke(Nothing, {focus, [Enum].ToObject(msg, m), New IntPtr(AscW(ch)), IntPtr.Zero})
