@@ -241,6 +241,9 @@ Public Class frmSELCUST
             g_option = "CANCEL"
             Me.Close()
             Return True 'mark message as processed
+        ElseIf dt.DefaultView.Count = 0 Then
+            ' On no rows Mono's grid throws from Edit on any other key, Shift or Tab among them.
+            Return True
         Else
             ' Keys not listed above, such as arrow keys, keep their normal behaviour, so grid
             ' navigation still works.

@@ -114,15 +114,18 @@ Public Class SalesTests
         Dim counts As String = ""
         Answer(Later(Sub(f)
                          Dim s As frmSELCUST = f
-                         s.txtlastname.Focus() ' as a click in the Name box
-                         TypeKeys(f, "X" & vbCr)
+                         Keyboard("X" & ChrW(Keys.ShiftKey) & ChrW(Keys.ControlKey) & vbTab & vbCr) ' from where the dialog puts the focus
                          counts = f.BindingContext(s.DataGrid1.DataSource).Count
-                         TypeKeys(f, ChrW(8))
+                         Keyboard(ChrW(8))
                          counts &= " " & f.BindingContext(s.DataGrid1.DataSource).Count
-                         TypeKeys(f, ChrW(27))
+                         Keyboard(vbCr)
                      End Sub))
+        ' Where Mono would print the fault and end the program, the test hears of it.
+        Dim fault As Threading.ThreadExceptionEventHandler = Sub(s, e) Messages.Add(e.Exception.Message)
+        AddHandler Application.ThreadException, fault
         m.cmdSELCUST.PerformClick()
-        Assert.Equal("0 1 CANCEL", counts & " " & g_option & String.Join(" ", Messages))
+        RemoveHandler Application.ThreadException, fault
+        Assert.Equal("0 1 OK 1", counts & " " & g_option & " " & m.lblCUSTOMER_ID.Text & String.Join(" ", Messages))
     End Sub
 
     <Fact>
