@@ -303,6 +303,7 @@ end_here:
                     Cart.Rows(i).Item("RET_TOTAL_PRICE") = Cart.Rows(i).Item("RET_PRICE") * Cart.Rows(i).Item("QTY") * ((100 - Cart.Rows(i).Item("DISC_RATE")) / 100)
                     Cart.Rows(i).Item("TOTAL_PRICE") = Cart.Rows(i).Item("PRICE") * Cart.Rows(i).Item("QTY") * ((100 - Cart.Rows(i).Item("DISC_RATE")) / 100)
 
+                    DataGrid1.Refresh()
                     CALC_TOTALS()
                     Exit For
                 End If
@@ -341,6 +342,7 @@ end_here:
             End If
         Next
 
+        DataGrid1.Refresh()
         CALC_TOTALS()
         g_changed = True
     End Function
@@ -375,6 +377,7 @@ end_here:
             End If
         Next
 
+        DataGrid1.Refresh()
         CALC_TOTALS()
         g_changed = True
     End Function

@@ -243,6 +243,7 @@ Public Class frmSOURCES
                 End If
             End If
         Next
+        DataGrid1.Refresh()
 
 
     End Sub
