@@ -212,8 +212,12 @@ Handles lblQUOTE_NO.TextChanged
     End Sub
     Protected Overrides Function ProcessCmdKey(ByRef msg As System.Windows.Forms.Message, ByVal keyData As System.Windows.Forms.Keys) As Boolean
 
-        ' Hands every key straight to the base form, so the form adds no shortcuts of its own
-        ' here.
+        ' Up and Down in the scan box only move the cart's line. The box's own list must not move:
+        ' under Mono it moves, and opens its dialog, before the box's KeyDown runs.
+        If (keyData = Keys.Up Or keyData = Keys.Down) And txtUPC_SCAN.Focused Then
+            txtUPC_SCAN_KeyDown(txtUPC_SCAN, New KeyEventArgs(keyData)) : g_updown = False : txtUPC_SCAN.Text = "" : Return True
+        End If
+        ' Hands every other key straight to the base form.
         Return MyBase.ProcessCmdKey(msg, keyData)
 
     End Function

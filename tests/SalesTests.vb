@@ -10,8 +10,8 @@ Public Class SalesTests
         Settings(8, 15, "BALLS", "S") : m.cmdNEW_ORDER.PerformClick()
         Product("111", "BALL", 20) : Product("222", "SHOE", 10, "SHOES")
         Scan(m, "111") : Scan(m, "222")
-        Key(m, Keys.Up) : Key(m, Keys.Oemplus) : Key(m, Keys.Oemplus) : Key(m, Keys.OemMinus)
-        Key(m, Keys.Down) : Key(m, Keys.Delete)
+        m.txtUPC_SCAN.Focus() : Keyboard(ChrW(Keys.Up)) : Key(m, Keys.Oemplus) : Key(m, Keys.Oemplus) : Key(m, Keys.OemMinus)
+        Keyboard(ChrW(Keys.Down)) : Key(m, Keys.Delete)
         Assert.Equal("111x2=40", Lines(m))
         Manual(m, "SERVICE", "10", "Labor") : Manual(m, "MISC", "5", "Bag") : Manual(m, "CREDIT", "3", "Return")
         Manual(m, "PACK", "4", "Box") : Manual(m, "BASKET", "6", "Fruit")
@@ -72,7 +72,7 @@ Public Class SalesTests
     Public Sub ViewAndChangeACartLine()
         Dim m As frmMAIN = StartMain()
         Product("111", "BALL", 20) : Product("222", "SHOE", 10)
-        Scan(m, "111") : Scan(m, "222") : Key(m, Keys.Up)
+        Scan(m, "111") : Scan(m, "222") : m.txtUPC_SCAN.Focus() : Keyboard(ChrW(Keys.Up))
         Dim seen As String = ""
         Answer(Later(Sub(f)
                          Dim a As frmADDLI = f
@@ -82,7 +82,7 @@ Public Class SalesTests
         Key(m, Keys.Right)
         Assert.Equal("111 BALL 20.00 111x3=27 222x1=10", seen & " " & Lines(m))
         Assert.Equal("$37.00 $0.00 $0.00 $0.00 $37.00", Totals(m))
-        Key(m, Keys.Down)
+        m.txtUPC_SCAN.Focus() : Keyboard(ChrW(Keys.Down))
         Answer(Later(Sub(f) CType(f, frmADDLI).cmdCLOSE.PerformClick()))
         Key(m, Keys.Right)
         Assert.Equal("111x3=27 222x1=10", Lines(m))
@@ -417,8 +417,6 @@ Public Class SalesTests
 
     Private Shared Sub Key(ByVal m As frmMAIN, ByVal k As Keys)
         Raise(m.txtUPC_SCAN, "OnKeyDown", New KeyEventArgs(k))
-        ' The arrows move the box's own list too, which the form swallows.
-        If k = Keys.Up Or k = Keys.Down Then m.txtUPC_SCAN.SelectedIndex = 0
     End Sub
 
     Private Shared Sub Raise(ByVal c As Control, ByVal name As String, ByVal e As EventArgs)
