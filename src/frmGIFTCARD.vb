@@ -245,4 +245,10 @@ Public Class frmGIFTCARD
     Private Sub txtBARCODE_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtBARCODE.TextChanged
 
     End Sub
+
+    Protected Overrides Function ProcessCmdKey(ByRef msg As Message, ByVal keyData As Keys) As Boolean
+        ' On no rows Mono's grid throws on the keys that move its cell, Left or End among them.
+        If DataGrid1.ContainsFocus AndAlso dtgc.DefaultView.Count = 0 Then Return True
+        Return MyBase.ProcessCmdKey(msg, keyData)
+    End Function
 End Class

@@ -217,6 +217,8 @@ Handles lblQUOTE_NO.TextChanged
         If (keyData = Keys.Up Or keyData = Keys.Down) And txtUPC_SCAN.Focused Then
             txtUPC_SCAN_KeyDown(txtUPC_SCAN, New KeyEventArgs(keyData)) : g_updown = False : txtUPC_SCAN.Text = "" : Return True
         End If
+        ' On a cart with no lines Mono's grid throws on the keys that move its cell.
+        If DataGrid1.ContainsFocus AndAlso CART_GETCOUNT() = 0 Then Return True
         ' Hands every other key straight to the base form.
         Return MyBase.ProcessCmdKey(msg, keyData)
 

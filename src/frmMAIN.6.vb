@@ -265,6 +265,8 @@ Partial Public Class frmMAIN
         ' Totals are recalculated from the loaded or empty cart before it is bound to the grid.
         CALC_TOTALS()
 
+        ' With AllowNew off, Mono's read-only grid does not start an edit on a cart with no lines.
+        Cart.DefaultView.AllowNew = False
         DataGrid1.DataSource = Cart
         SETUP_DATAGRID()
 

@@ -1121,4 +1121,10 @@ Public Class frmReportGrid
             p_main = False
         End If
     End Sub
+
+    Protected Overrides Function ProcessCmdKey(ByRef msg As Message, ByVal keyData As Keys) As Boolean
+        ' On no rows Mono's grid throws on the keys that move its cell, Left or End among them.
+        If DataGrid1.ContainsFocus AndAlso dt.DefaultView.Count = 0 Then Return True
+        Return MyBase.ProcessCmdKey(msg, keyData)
+    End Function
 End Class

@@ -274,6 +274,8 @@ Public Class frmSELITEM
         ' that only these columns appear.
         DataGrid1.TableStyles.Add(ts1)
 
+        ' With AllowNew off, Mono's read-only grid does not start an edit on a list with no rows.
+        dt.DefaultView.AllowNew = False
         DataGrid1.DataSource = dt
         DataGrid1.Refresh()
 
@@ -406,6 +408,8 @@ Public Class frmSELITEM
             Return True
 
         End If
+        ' On no rows Mono's grid throws on the keys that move its cell, Left or End among them.
+        If DataGrid1.ContainsFocus AndAlso dt.DefaultView.Count = 0 Then Return True
         Return MyBase.ProcessCmdKey(msg, keyData)
 
     End Function

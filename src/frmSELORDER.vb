@@ -466,8 +466,8 @@ Public Class frmSELORDER
 
     ''' <summary>
     ''' Catches Escape (27) and Enter (13) before any control sees them: Escape cancels and closes,
-    ''' Enter selects the current row. Returning True marks the key as handled. All other keys go to
-    ''' the base class.
+    ''' Enter selects the current row. Returning True marks the key as handled. While the grid has
+    ''' the focus and no rows, every other key is dropped; otherwise they go to the base class.
     ''' </summary>
     Protected Overrides Function ProcessCmdKey(ByRef msg As System.Windows.Forms.Message, ByVal keyData As System.Windows.Forms.Keys) As Boolean
         Dim m As Long
@@ -482,6 +482,8 @@ Public Class frmSELORDER
                 Call select_order()
                 Return True
             End If
+            ' On no rows Mono's grid throws on the keys that move its cell, Left or End among them.
+            If DataGrid1.ContainsFocus AndAlso CType(DataGrid1.DataSource, DataView).Count = 0 Then Return True
         Catch Ex As Exception
 
         End Try

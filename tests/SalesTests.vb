@@ -129,6 +129,27 @@ Public Class SalesTests
     End Sub
 
     <Fact>
+    Public Sub NoClickOrKeyOnAnEmptyGridEndsTheProgram()
+        Dim m As frmMAIN = StartMain()
+        Dim strokes As String = ChrW(Keys.Left) & ChrW(Keys.End) & ChrW(Keys.PageUp) & ChrW(Keys.PageDown) & ChrW(Keys.ShiftKey) & vbTab
+        Dim fault As Threading.ThreadExceptionEventHandler = Sub(s, e) Messages.Add(e.Exception.StackTrace)
+        Dim poke As Action(Of DataGrid) = Sub(g)
+                                              Mouse(g) : Keyboard(strokes)
+                                          End Sub
+        AddHandler Application.ThreadException, fault
+        Try
+            poke(m.DataGrid1)
+            Work(Sub() Scan(m, "?Z"), Sub(f) poke(CType(f, frmSELITEM).DataGrid1))
+            Work(Sub() m.mnuGETORDER.PerformClick(), Sub(f) poke(CType(f, frmSELORDER).DataGrid1))
+            Work(Sub() m.cmdGCHIST.PerformClick(), Sub(f) poke(CType(f, frmGIFTCARD).DataGrid1))
+            Work(Sub() m.mnuBookedSales.PerformClick(), Sub(r) Work(Sub() CType(r, frmREPORT_SALES).txtDisplayReport.PerformClick(), Sub(g) poke(CType(g, frmReportGrid).DataGrid1)))
+        Finally
+            RemoveHandler Application.ThreadException, fault
+        End Try
+        Assert.Empty(Messages)
+    End Sub
+
+    <Fact>
     Public Sub ReopenASavedSale()
         Dim m As frmMAIN = StartMain()
         Product("111", "BALL", 20) : Product("222", "SHOE", 10)
@@ -394,19 +415,30 @@ Public Class SalesTests
     ''' at that moment, through the form's key handling first (where Enter presses the accept button).
     ''' </summary>
     Private Shared Sub Keyboard(ByVal text As String)
-        Dim xplat As Type = GetType(Control).Assembly.GetType("System.Windows.Forms.XplatUI")
-        Dim msg As Type = xplat.Assembly.GetType("System.Windows.Forms.Msg")
-        Dim send As MethodInfo = xplat.GetMethod("SendMessage", BindingFlags.NonPublic Or BindingFlags.Static, Nothing, {GetType(IntPtr), msg, GetType(IntPtr), GetType(IntPtr)}, Nothing)
-        Dim getFocus As MethodInfo = xplat.GetMethod("GetFocus", BindingFlags.NonPublic Or BindingFlags.Static)
+        Dim getFocus As MethodInfo = Xplat.GetMethod("GetFocus", BindingFlags.NonPublic Or BindingFlags.Static)
         For Each ch As Char In text
             Dim focus As IntPtr = getFocus.Invoke(Nothing, Nothing)
             If Control.FromHandle(focus).PreProcessControlMessage(Message.Create(focus, &H100, New IntPtr(AscW(ch)), IntPtr.Zero)) <> PreProcessControlState.MessageProcessed Then
                 For Each m As Integer In {&H100, &H102, &H101} ' key down, character, key up
-                    send.Invoke(Nothing, {focus, [Enum].ToObject(msg, m), New IntPtr(AscW(ch)), IntPtr.Zero})
+                    Send(focus, m, AscW(ch), 0)
                 Next
             End If
             Application.DoEvents()
         Next
+    End Sub
+
+    ''' <summary>A left click in the middle of the control, as its window gets it from the mouse.</summary>
+    Private Shared Sub Mouse(ByVal c As Control)
+        Send(c.Handle, &H201, 1, c.Height \ 2 << 16 Or c.Width \ 2) ' button down, then up
+        Send(c.Handle, &H202, 0, c.Height \ 2 << 16 Or c.Width \ 2)
+        Application.DoEvents()
+    End Sub
+
+    Private Shared ReadOnly Xplat As Type = GetType(Control).Assembly.GetType("System.Windows.Forms.XplatUI")
+
+    Private Shared Sub Send(ByVal window As IntPtr, ByVal msg As Integer, ByVal wparam As Integer, ByVal lparam As Integer)
+        Dim type As Type = Xplat.Assembly.GetType("System.Windows.Forms.Msg")
+        Xplat.GetMethod("SendMessage", BindingFlags.NonPublic Or BindingFlags.Static, Nothing, {GetType(IntPtr), type, GetType(IntPtr), GetType(IntPtr)}, Nothing).Invoke(Nothing, {window, [Enum].ToObject(type, msg), New IntPtr(wparam), New IntPtr(lparam)})
     End Sub
 
     Private Shared Sub PickDate(ByVal m As frmMAIN, ByVal d As Date)
