@@ -248,7 +248,6 @@ Public Class frmGIFTCARD
 
     Protected Overrides Function ProcessCmdKey(ByRef msg As Message, ByVal keyData As Keys) As Boolean
         ' On no rows Mono's grid throws on the keys that move its cell, Left or End among them.
-        If DataGrid1.ContainsFocus AndAlso dtgc.DefaultView.Count = 0 Then Return True
-        Return MyBase.ProcessCmdKey(msg, keyData)
+        Return MyBase.ProcessCmdKey(msg, keyData) OrElse (DataGrid1.ContainsFocus AndAlso dtgc.DefaultView.Count = 0)
     End Function
 End Class

@@ -217,10 +217,9 @@ Handles lblQUOTE_NO.TextChanged
         If (keyData = Keys.Up Or keyData = Keys.Down) And txtUPC_SCAN.Focused Then
             txtUPC_SCAN_KeyDown(txtUPC_SCAN, New KeyEventArgs(keyData)) : g_updown = False : txtUPC_SCAN.Text = "" : Return True
         End If
-        ' On a cart with no lines Mono's grid throws on the keys that move its cell.
-        If DataGrid1.ContainsFocus AndAlso CART_GETCOUNT() = 0 Then Return True
-        ' Hands every other key straight to the base form.
-        Return MyBase.ProcessCmdKey(msg, keyData)
+        ' Hands every other key to the base form (the menu shortcuts); on a cart with no lines the
+        ' rest are dropped, as Mono's grid throws on the keys that move its cell.
+        Return MyBase.ProcessCmdKey(msg, keyData) OrElse (DataGrid1.ContainsFocus AndAlso CART_GETCOUNT() = 0)
 
     End Function
     Private Sub cmdPrint_Click( _

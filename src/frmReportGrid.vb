@@ -1124,7 +1124,6 @@ Public Class frmReportGrid
 
     Protected Overrides Function ProcessCmdKey(ByRef msg As Message, ByVal keyData As Keys) As Boolean
         ' On no rows Mono's grid throws on the keys that move its cell, Left or End among them.
-        If DataGrid1.ContainsFocus AndAlso dt.DefaultView.Count = 0 Then Return True
-        Return MyBase.ProcessCmdKey(msg, keyData)
+        Return MyBase.ProcessCmdKey(msg, keyData) OrElse (DataGrid1.ContainsFocus AndAlso dt.DefaultView.Count = 0)
     End Function
 End Class

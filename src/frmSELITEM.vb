@@ -409,8 +409,7 @@ Public Class frmSELITEM
 
         End If
         ' On no rows Mono's grid throws on the keys that move its cell, Left or End among them.
-        If DataGrid1.ContainsFocus AndAlso dt.DefaultView.Count = 0 Then Return True
-        Return MyBase.ProcessCmdKey(msg, keyData)
+        Return MyBase.ProcessCmdKey(msg, keyData) OrElse (DataGrid1.ContainsFocus AndAlso dt.DefaultView.Count = 0)
 
     End Function
 
