@@ -216,7 +216,8 @@ end_here:
         Dim z As Long
         Dim upcscan As String
 
-        If x < 0 Then Exit Function
+        ' The index is -1 when the cart has no lines; on a new, empty cart Mono's grid gives 0.
+        If x < 0 Or CART_GETCOUNT() = 0 Then Exit Function
 
         upcscan = DataGrid1.Item(x, 0)
         z = 0
@@ -248,7 +249,7 @@ end_here:
         Dim dt As New DataTable
         Dim upc_scan As String, old_qty As Integer
 
-        If x < 0 Then Exit Function
+        If x < 0 Or CART_GETCOUNT() = 0 Then Exit Function
 
         upc_scan = DataGrid1.Item(x, 0)
         If upc_scan = "GIFTCARD" Then
@@ -320,7 +321,7 @@ end_here:
         Dim z As Object
         Dim upcscan As String
 
-        If x < 0 Then Exit Function
+        If x < 0 Or CART_GETCOUNT() = 0 Then Exit Function
 
         upcscan = DataGrid1.Item(x, 0)
         If upcscan = "GIFTCARD" Then
@@ -353,7 +354,7 @@ end_here:
         Dim z As Object
         Dim upcscan As String
 
-        If x < 0 Then Exit Function
+        If x < 0 Or CART_GETCOUNT() = 0 Then Exit Function
 
         upcscan = DataGrid1.Item(x, 0)
 

@@ -150,6 +150,22 @@ Public Class SalesTests
     End Sub
 
     <Fact>
+    Public Sub NoCartKeyOrDoubleClickOnANewEmptyCartEndsTheProgram()
+        Dim m As frmMAIN = StartMain()
+        Dim fault As Threading.ThreadExceptionEventHandler = Sub(s, e) Messages.Add(e.Exception.StackTrace)
+        AddHandler Application.ThreadException, fault
+        Try
+            For sale As Integer = 1 To 2 ' the new sale at the start, then the one after New
+                m.txtUPC_SCAN.Focus() : Keyboard(ChrW(Keys.Delete) & ChrW(Keys.Oemplus) & ChrW(Keys.OemMinus) & ChrW(Keys.Right))
+                Mouse(m.DataGrid1, 2) : m.cmdNEW_ORDER.PerformClick()
+            Next
+        Finally
+            RemoveHandler Application.ThreadException, fault
+        End Try
+        Assert.Empty(Messages)
+    End Sub
+
+    <Fact>
     Public Sub ReopenASavedSale()
         Dim m As frmMAIN = StartMain()
         Product("111", "BALL", 20) : Product("222", "SHOE", 10)
@@ -427,10 +443,12 @@ Public Class SalesTests
         Next
     End Sub
 
-    ''' <summary>A left click in the middle of the control, as its window gets it from the mouse.</summary>
-    Private Shared Sub Mouse(ByVal c As Control)
-        Send(c.Handle, &H201, 1, c.Height \ 2 << 16 Or c.Width \ 2) ' button down, then up
-        Send(c.Handle, &H202, 0, c.Height \ 2 << 16 Or c.Width \ 2)
+    ''' <summary>A left click, or double-click, in the middle of the control, as its window gets it from the mouse.</summary>
+    Private Shared Sub Mouse(ByVal c As Control, Optional ByVal clicks As Integer = 1)
+        For i As Integer = 1 To clicks ' button down (the second of a double-click as its own message), then up
+            Send(c.Handle, If(i = 1, &H201, &H203), 1, c.Height \ 2 << 16 Or c.Width \ 2)
+            Send(c.Handle, &H202, 0, c.Height \ 2 << 16 Or c.Width \ 2)
+        Next
         Application.DoEvents()
     End Sub
 
