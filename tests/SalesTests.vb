@@ -120,11 +120,7 @@ Public Class SalesTests
                          counts &= " " & f.BindingContext(s.DataGrid1.DataSource).Count
                          Keyboard(vbCr)
                      End Sub))
-        ' Where Mono would print the fault and end the program, the test hears of it.
-        Dim fault As Threading.ThreadExceptionEventHandler = Sub(s, e) Messages.Add(e.Exception.Message)
-        AddHandler Application.ThreadException, fault
-        m.cmdSELCUST.PerformClick()
-        RemoveHandler Application.ThreadException, fault
+        Recording(Sub() m.cmdSELCUST.PerformClick())
         Assert.Equal("0 1 OK 1", counts & " " & g_option & " " & m.lblCUSTOMER_ID.Text & String.Join(" ", Messages))
     End Sub
 
@@ -132,36 +128,28 @@ Public Class SalesTests
     Public Sub NoClickOrKeyOnAnEmptyGridEndsTheProgram()
         Dim m As frmMAIN = StartMain()
         Dim strokes As String = ChrW(Keys.Left) & ChrW(Keys.End) & ChrW(Keys.PageUp) & ChrW(Keys.PageDown) & ChrW(Keys.ShiftKey) & vbTab
-        Dim fault As Threading.ThreadExceptionEventHandler = Sub(s, e) Messages.Add(e.Exception.StackTrace)
         Dim poke As Action(Of DataGrid) = Sub(g)
                                               Mouse(g) : Keyboard(strokes)
                                           End Sub
-        AddHandler Application.ThreadException, fault
-        Try
-            poke(m.DataGrid1)
-            Work(Sub() Scan(m, "?Z"), Sub(f) poke(CType(f, frmSELITEM).DataGrid1))
-            Work(Sub() m.mnuGETORDER.PerformClick(), Sub(f) poke(CType(f, frmSELORDER).DataGrid1))
-            Work(Sub() m.cmdGCHIST.PerformClick(), Sub(f) poke(CType(f, frmGIFTCARD).DataGrid1))
-            Work(Sub() m.mnuBookedSales.PerformClick(), Sub(r) Work(Sub() CType(r, frmREPORT_SALES).txtDisplayReport.PerformClick(), Sub(g) poke(CType(g, frmReportGrid).DataGrid1)))
-        Finally
-            RemoveHandler Application.ThreadException, fault
-        End Try
+        Recording(Sub()
+                      poke(m.DataGrid1)
+                      Work(Sub() Scan(m, "?Z"), Sub(f) poke(CType(f, frmSELITEM).DataGrid1))
+                      Work(Sub() m.mnuGETORDER.PerformClick(), Sub(f) poke(CType(f, frmSELORDER).DataGrid1))
+                      Work(Sub() m.cmdGCHIST.PerformClick(), Sub(f) poke(CType(f, frmGIFTCARD).DataGrid1))
+                      Work(Sub() m.mnuBookedSales.PerformClick(), Sub(r) Work(Sub() CType(r, frmREPORT_SALES).txtDisplayReport.PerformClick(), Sub(g) poke(CType(g, frmReportGrid).DataGrid1)))
+                  End Sub)
         Assert.Empty(Messages)
     End Sub
 
     <Fact>
     Public Sub NoCartKeyOrDoubleClickOnANewEmptyCartEndsTheProgram()
         Dim m As frmMAIN = StartMain()
-        Dim fault As Threading.ThreadExceptionEventHandler = Sub(s, e) Messages.Add(e.Exception.StackTrace)
-        AddHandler Application.ThreadException, fault
-        Try
-            For sale As Integer = 1 To 2 ' the new sale at the start, then the one after New
-                m.txtUPC_SCAN.Focus() : Keyboard(ChrW(Keys.Delete) & ChrW(Keys.Oemplus) & ChrW(Keys.OemMinus) & ChrW(Keys.Right))
-                Mouse(m.DataGrid1, 2) : m.cmdNEW_ORDER.PerformClick()
-            Next
-        Finally
-            RemoveHandler Application.ThreadException, fault
-        End Try
+        Recording(Sub()
+                      For sale As Integer = 1 To 2 ' the new sale at the start, then the one after New
+                          m.txtUPC_SCAN.Focus() : Keyboard(ChrW(Keys.Delete) & ChrW(Keys.Oemplus) & ChrW(Keys.OemMinus) & ChrW(Keys.Right))
+                          Mouse(m.DataGrid1, 2) : m.cmdNEW_ORDER.PerformClick()
+                      Next
+                  End Sub)
         Assert.Empty(Messages)
     End Sub
 
@@ -441,6 +429,20 @@ Public Class SalesTests
             End If
             Application.DoEvents()
         Next
+    End Sub
+
+    ''' <summary>
+    ''' Does the work with each fault that reaches Application.ThreadException recorded in Messages:
+    ''' where Mono would print the fault and end the program, the test hears of it.
+    ''' </summary>
+    Private Shared Sub Recording(ByVal work As Action)
+        Dim fault As Threading.ThreadExceptionEventHandler = Sub(s, e) Messages.Add(e.Exception.StackTrace)
+        AddHandler Application.ThreadException, fault
+        Try
+            work()
+        Finally
+            RemoveHandler Application.ThreadException, fault
+        End Try
     End Sub
 
     ''' <summary>A left click, or double-click, in the middle of the control, as its window gets it from the mouse.</summary>
