@@ -71,8 +71,8 @@ Module basCal
         m_g.DrawString("Sat", m_bold_font, Brushes.DarkBlue, 30 + (m_col * 6), 43)
 
 
-        ' The string is parsed with the current culture, so it relies on month-first order.
-        Dim l_curdate As DateTime = CType(p_curdate.Month & "/1/" & p_curdate.Year, DateTime)
+        ' The first of the month is built from its parts, so the culture's date order does not matter.
+        Dim l_curdate As DateTime = New DateTime(p_curdate.Year, p_curdate.Month, 1)
         ' Sunday is 0, so a month starting on Wednesday (3) steps back three days to the Sunday
         ' before.
         l_curdate = DateAdd(DateInterval.Day, l_curdate.DayOfWeek * -1, l_curdate)
@@ -108,6 +108,14 @@ Module basCal
             Next
 
         Next
+
+        m_font_lil.Dispose()
+        m_font_normal.Dispose()
+        m_bold_font.Dispose()
+        m_pen_blue_light.Dispose()
+        m_pen_blue_big.Dispose()
+        m_pen.Dispose()
+        m_g.Dispose()
 
     End Function
 
@@ -154,12 +162,11 @@ Module basCal
 
         For l_i = 0 To 5
             Dim l_err As Boolean
-            Dim l_dtestr As String = p_mon & "/" & (p_day - l_i) & "/" & p_yr
             Dim l_dte As DateTime
 
             Try
                 l_err = False
-                l_dte = CType(l_dtestr, DateTime)
+                l_dte = New DateTime(CInt(p_yr), CInt(p_mon), CInt(p_day - l_i))
             Catch ex As Exception
                 l_err = True
             End Try
@@ -167,8 +174,7 @@ Module basCal
             If l_err = False Then Return l_dte
         Next
 
-        Dim l_strdate As String = p_mon & "/1/" & p_yr
-        Return CType(l_strdate, DateTime)
+        Return New DateTime(CInt(p_yr), CInt(p_mon), 1)
 
     End Function
 
