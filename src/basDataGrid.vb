@@ -42,28 +42,28 @@ module basDataGrid
         ''' </summary>
         Protected Overrides Sub Paint(ByVal g As System.Drawing.Graphics, ByVal bounds As System.Drawing.Rectangle, ByVal source As System.Windows.Forms.CurrencyManager, ByVal rowNum As Integer, ByVal backBrush As System.Drawing.Brush, ByVal foreBrush As System.Drawing.Brush, ByVal alignToRight As Boolean)
             Try
-                backBrush = New SolidBrush(Color.White)
-                foreBrush = New SolidBrush(Color.Black)
+                backBrush = Brushes.White
+                foreBrush = Brushes.Black
                 MyBase.Paint(g, bounds, source, rowNum, backBrush, foreBrush, alignToRight)
 
                 If thighlightcolumn = True Then
-                    backBrush = New SolidBrush(Color.LightSteelBlue)
-                    foreBrush = New SolidBrush(Color.Black)
+                    backBrush = Brushes.LightSteelBlue
+                    foreBrush = Brushes.Black
                     MyBase.Paint(g, bounds, source, rowNum, backBrush, foreBrush, alignToRight)
                 End If
 
                 ' Every column of this type compares against the same shared index, so the yellow
                 ' row moves in all of them when that field changes.
                 If basMAIN.g_currentrowindex = rowNum Then
-                    backBrush = New SolidBrush(Color.Yellow)
-                    foreBrush = New SolidBrush(Color.Black)
+                    backBrush = Brushes.Yellow
+                    foreBrush = Brushes.Black
                     MyBase.Paint(g, bounds, source, rowNum, backBrush, foreBrush, alignToRight)
                 End If
 
             Catch ex As Exception
-                MsgBox(ex.Message)
+                Debug.WriteLine(ex.Message)
             Finally
-                ' This runs after success and after a shown error alike, so a cell still ends up
+                ' This runs after success and after a logged error alike, so a cell still ends up
                 ' painted with the last brushes set before any failure.
                 MyBase.Paint(g, bounds, source, rowNum, backBrush, foreBrush, alignToRight)
             End Try
@@ -91,26 +91,26 @@ module basDataGrid
         Protected Overrides Sub Paint(ByVal g As System.Drawing.Graphics, ByVal bounds As System.Drawing.Rectangle, ByVal source As System.Windows.Forms.CurrencyManager, ByVal rowNum As Integer, ByVal backBrush As System.Drawing.Brush, ByVal foreBrush As System.Drawing.Brush, ByVal alignToRight As Boolean)
             Try
 
-                backBrush = New SolidBrush(Color.White)
-                foreBrush = New SolidBrush(Color.Black)
+                backBrush = Brushes.White
+                foreBrush = Brushes.Black
 
                 MyBase.Paint(g, bounds, source, rowNum, backBrush, foreBrush, alignToRight)
 
                 If thighlightcolumn = True Then
-                    backBrush = New SolidBrush(Color.LightSteelBlue)
-                    foreBrush = New SolidBrush(Color.Black)
+                    backBrush = Brushes.LightSteelBlue
+                    foreBrush = Brushes.Black
                     MyBase.Paint(g, bounds, source, rowNum, backBrush, foreBrush, alignToRight)
 
                 End If
 
                 If basMAIN.g_currentrowindex2 = rowNum Then
-                    backBrush = New SolidBrush(Color.Yellow)
-                    foreBrush = New SolidBrush(Color.Black)
+                    backBrush = Brushes.Yellow
+                    foreBrush = Brushes.Black
                     MyBase.Paint(g, bounds, source, rowNum, backBrush, foreBrush, alignToRight)
                 End If
 
             Catch ex As Exception
-                MsgBox(ex.Message)
+                Debug.WriteLine(ex.Message)
             Finally
                 MyBase.Paint(g, bounds, source, rowNum, backBrush, foreBrush, alignToRight)
             End Try
@@ -180,9 +180,9 @@ module basDataGrid
                 NoRowsInDataTable = CType(Me.dg.DataSource, DataView).Count
             ElseIf TypeOf Me.dg.DataSource Is ArrayList Then
                 NoRowsInDataTable = CType(Me.dg.DataSource, ArrayList).Count
-            Else
-                ' Any data source other than DataTable, DataView or ArrayList is cast to
-                ' Collection, and a source of another type makes this cast throw.
+            ElseIf TypeOf Me.dg.DataSource Is Collection Then
+                ' A Collection data source is counted here; any other source leaves the
+                ' count at zero.
                 NoRowsInDataTable = CType(Me.dg.DataSource, Collection).Count
             End If
             ' The row count only goes to debug output and is not used to size anything.
@@ -291,10 +291,10 @@ module basDataGrid
         'This bit handles row addition along with recalculating the grid
         Private Sub cm_PositionChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cm.PositionChanged
             Static lngPreviousPosition As Integer = 0
-            ' Needs the grid's DataSource to be a DataTable. The currency manager's count exceeds
+            ' Only runs when the grid's DataSource is a DataTable. The currency manager's count exceeds
             ' Rows.Count while a row added through the grid is not yet committed, and only then
             ' are heights reapplied and layout forced.
-            If cm.Count > CType(Me.dg.DataSource, DataTable).Rows.Count Then
+            If TypeOf Me.dg.DataSource Is DataTable AndAlso cm.Count > CType(Me.dg.DataSource, DataTable).Rows.Count Then
                 Dim k, t As Integer
                 For k = 0 To arHeights.Count - 1
                     Dim p As Reflection.PropertyInfo = arHeights(k).GetType.GetProperty("Height")
@@ -321,7 +321,7 @@ module basDataGrid
             End Sub
 
             Public Overloads Function ToString(ByVal format As String, ByVal fp As System.IFormatProvider) As String Implements System.IFormattable.ToString
-                If format.Equals("b") Then
+                If format IsNot Nothing AndAlso format.Equals("b") Then
                     Return "xxxxxx"
                 Else
                     Return myValue.ToString(format, fp)
