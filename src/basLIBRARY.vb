@@ -97,7 +97,7 @@ Module basLIBRARY
             Return ""
         Else
             FD = st
-            If Str(st) = "" Then FD = ""
+            If CStr(st) = "" Then FD = ""
             Return FD
         End If
     End Function
@@ -247,7 +247,7 @@ Module basLIBRARY
 
             If dt1.Rows.Count <> dt2.Rows.Count Then 'there is row on dr2 not on dt1
                 f = -1
-                For Each r2 In dt2.Rows
+                For Each r2 In dt2.Select()
                     f = -1
                     For Each r1 In dt1.Rows
                         If r1.Item(p_keyfield) = r2.Item(p_keyfield) Then f = 1
