@@ -123,6 +123,7 @@ Module basPRINTING
             mycurrenty = p_y
             If InStr(p_flags, ";") = 0 Then mycurrenty = mycurrenty + p_font.Height
         End If
+        p_font.Dispose()
     End Function
 
     ' wraps text to a width of lgth
@@ -164,6 +165,7 @@ Module basPRINTING
         ' Even with X, the returned value is the row below the last line, so callers can size a
         ' block before drawing it.
         If InStr(p_flags, ";") = 0 And InStr(p_flags, "X") = 0 Then mycurrenty = p_curr
+        p_font.Dispose()
         Return p_curr
     End Function
 
