@@ -118,6 +118,7 @@ Public Class frmADDLI
     ''' </summary>
     Private Sub cmdOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdOK.Click
         Dim new_record As Boolean
+        Dim addli_locked As Boolean
         Dim tmpCommand As OleDbDataAdapter
         Dim tmpCommand2 As SqlDataAdapter
         Dim SQL As Object
@@ -178,10 +179,11 @@ Public Class frmADDLI
                     Exit Sub
                 End If
                 ' The "ADDLI" lock is taken before reading the row. It is released by UNLOCK
-                ' either after the update or before the demo-limit exit.
+                ' after the update, before the demo-limit exit, or when an error is caught.
                 If FLOCK("ADDLI") = False Then
                     Exit Sub
                 End If
+                addli_locked = True
                 Dim SQL2 As Object
                 Dim myField As Object
 
@@ -210,6 +212,7 @@ Public Class frmADDLI
                     SQL2 = "select top 10 * from pos_products where (IsDeleted IS NULL or IsDeleted<>'Y')"
                     If SQL_DATATABLE(myDataTableB, SQL2, usedb, "") >= 10 Then
                         UNLOCK("ADDLI")
+                        addli_locked = False
                         MsgBox("This demo version only allows you to save up to a maximum of 10 inventory items.", vbOKOnly, "POS Pro Shop Demo")
                         Me.Close()
                         Exit Sub
@@ -264,6 +267,7 @@ Public Class frmADDLI
                 ' columns match the ones read.
                 SQL_DATAUPDATE(myDataTableA, SQL, usedb, "")
                 UNLOCK("ADDLI")
+                addli_locked = False
                 If new_record = True Then
                     ' An order number of 0 is logged as -1 for a new item.
                     If Val(lblorder_no.Text) = 0 Then
@@ -285,6 +289,7 @@ Public Class frmADDLI
             g_option = "OK"
             Me.Close()
         Catch ex As Exception
+            If addli_locked Then UNLOCK("ADDLI")
             MsgBox(ex.Message)
         End Try
     End Sub
