@@ -101,7 +101,7 @@ Public Class frmDBSETUP
             Me.OpenFileDialog1.RestoreDirectory = True
             Me.OpenFileDialog1.InitialDirectory = g_startpath
             Me.OpenFileDialog1.FileName = "PosData.mdb"
-            Me.OpenFileDialog1.ShowDialog()
+            If Me.OpenFileDialog1.ShowDialog() <> System.Windows.Forms.DialogResult.OK Then Exit Sub
 
             Me.txtAccessPath.Text = OpenFileDialog1.FileName
         Catch ex As Exception
@@ -116,7 +116,7 @@ Public Class frmDBSETUP
             Me.OpenFileDialog1.RestoreDirectory = True
             Me.OpenFileDialog1.InitialDirectory = g_akmpath
             Me.OpenFileDialog1.FileName = "bpdata.mdb"
-            Me.OpenFileDialog1.ShowDialog()
+            If Me.OpenFileDialog1.ShowDialog() <> System.Windows.Forms.DialogResult.OK Then Exit Sub
 
             Me.txtRENVIRELProShopDb.Text = OpenFileDialog1.FileName
         Catch ex As Exception
@@ -134,7 +134,7 @@ Public Class frmDBSETUP
             Me.OpenFileDialog1.InitialDirectory = ""
             ' The wildcard default lists the timestamped PosData files in the dialog.
             Me.OpenFileDialog1.FileName = "PosData*.mdb"
-            Me.OpenFileDialog1.ShowDialog()
+            If Me.OpenFileDialog1.ShowDialog() <> System.Windows.Forms.DialogResult.OK Then Exit Sub
 
             dbname = Me.OpenFileDialog1.FileName
 
@@ -159,7 +159,7 @@ Public Class frmDBSETUP
             End If
 
         Catch ex As Exception
-
+            MsgBox("There was an error restoring the database: " & ex.Message, MsgBoxStyle.OkOnly, "")
         End Try
 
     End Sub
