@@ -229,9 +229,9 @@ Public Class frmDELITEM
 
                 cnt = cnt + 1
                 li_key = CLng(v("Table_Id"))
-                ' A Table_Id of 42, for example, gives UPDATE PRODUCTS SET ISDELETED='Y' WHERE
+                ' A Table_Id of 42, for example, gives UPDATE POS_PRODUCTS SET ISDELETED='Y' WHERE
                 ' TABLE_ID=42.
-                vr = "UPDATE PRODUCTS SET ISDELETED='Y' WHERE TABLE_ID=" & CStr(li_key)
+                vr = "UPDATE POS_PRODUCTS SET ISDELETED='Y' WHERE TABLE_ID=" & CStr(li_key)
                 dtc.Clear()
                 das.SelectCommand.Connection.ConnectionString = sqlconn
                 das.SelectCommand.CommandText = vr
