@@ -358,11 +358,11 @@ Public Class frmEditInv
         strsql = "SELECT TABLE_ID FROM POS_INVENTORY_LOG WHERE ADJUST_TYPE='NEW_ITEM' AND INVCTL='" & SQLSafe(txtinvctl.Text) & "'"
         Dim ans
         ' An existing item with no NEW_ITEM log entry gets one before the EDIT_ITEM entry below.
-        ' Both entries carry qty_diff.
+        ' Only the EDIT_ITEM entry carries qty_diff.
         If is_new_item = False Then 'editing existing item
             ans = SQL_DATATABLE(dt, strsql, usedb, "")
             If ans = 0 Then
-                LOG_INVENTORY_CHANGE(lblptype.Text, txtinvctl.Text, "", qty_diff, "NEW_ITEM", CDbl(txtcost.Text), 0, True)
+                LOG_INVENTORY_CHANGE(lblptype.Text, txtinvctl.Text, "", 0, "NEW_ITEM", Val(txtcost.Text), 0, True)
             End If
         End If
 
@@ -370,7 +370,7 @@ Public Class frmEditInv
         If is_new_item = True Then
             strmsg = "NEW_ITEM"
         End If
-        LOG_INVENTORY_CHANGE(lblptype.Text, txtinvctl.Text, "", qty_diff, strmsg, CDbl(txtcost.Text), 0, is_new_item)
+        LOG_INVENTORY_CHANGE(lblptype.Text, txtinvctl.Text, "", qty_diff, strmsg, Val(txtcost.Text), 0, is_new_item)
 
         If lblptype.Text = "PRODUCT" Then
             ' lbltable_id is still -1 for an item just added, because only get_item updates it.
