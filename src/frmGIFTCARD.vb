@@ -54,11 +54,16 @@ Public Class frmGIFTCARD
             Exit Sub
         End If
 
-        ' Val reads leading digits and ignores the rest, so "abc" gives 0 and is rejected, while
-        ' "12abc" gives 12 and passes this check.
-        If Val(txtCARDAMOUNT.Text.Trim) <= 0 Then
+        ' Val reads leading digits and ignores the rest, so "abc" gives 0 and is rejected; text
+        ' such as "12abc" is rejected by the IsNumeric test.
+        If Not IsNumeric(txtCARDAMOUNT.Text.Trim) OrElse Val(txtCARDAMOUNT.Text.Trim) <= 0 Then
             MsgBox("Please enter amount of card!")
             txtCARDAMOUNT.Focus()
+            Exit Sub
+        End If
+        If Not IsNumeric(txtCHARGEDAMT.Text.Trim) Then
+            MsgBox("Please enter charged amount!")
+            txtCHARGEDAMT.Focus()
             Exit Sub
         End If
         g_option = "OK"
@@ -204,12 +209,12 @@ Public Class frmGIFTCARD
     Private Sub txtCARDAMOUNT_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtCARDAMOUNT.LostFocus
         ' Reformats the amount with FCURR and copies it into the charged amount. Charged therefore
         ' defaults to the card value and must be edited after this field to differ.
-        txtCARDAMOUNT.Text = FCURR(CDbl(txtCARDAMOUNT.Text))
+        If IsNumeric(txtCARDAMOUNT.Text) Then txtCARDAMOUNT.Text = FCURR(CDbl(txtCARDAMOUNT.Text))
         txtCHARGEDAMT.Text = txtCARDAMOUNT.Text
     End Sub
 
     Private Sub txtCHARGEDAMT_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtCHARGEDAMT.LostFocus
-        txtCHARGEDAMT.Text = FCURR(CDbl(txtCHARGEDAMT.Text))
+        If IsNumeric(txtCHARGEDAMT.Text) Then txtCHARGEDAMT.Text = FCURR(CDbl(txtCHARGEDAMT.Text))
 
     End Sub
 
