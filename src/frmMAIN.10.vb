@@ -129,10 +129,10 @@ Partial Public Class frmMAIN
                 objDataRow("DESCRIPTION") = Mid(strDESCR2, 1, 255)
                 objDataRow("COST") = 0
                 objDataRow("DISC_RATE") = 0
-                objDataRow("RET_PRICE") = Val(strPRICE)
-                objDataRow("PRICE") = Val(strPRICE)
+                objDataRow("RET_PRICE") = Math.Abs(Val(strPRICE))
+                objDataRow("PRICE") = Math.Abs(Val(strPRICE))
                 ' A quantity of -1 makes the line negative. An amount of 20 gives totals of
-                ' -20, which lowers the sale. Typing "-20" instead would give +20.
+                ' -20, which lowers the sale. Typing "-20" is read as 20 and also gives -20.
                 objDataRow("QTY") = -1
                 objDataRow("RET_TOTAL_PRICE") = objDataRow("QTY") * objDataRow("RET_PRICE")
                 objDataRow("TOTAL_PRICE") = objDataRow("QTY") * objDataRow("PRICE")
