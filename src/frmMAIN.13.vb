@@ -315,7 +315,7 @@ ByVal e As System.EventArgs)
 
 
             SaveFileDialog1.FileName = fname
-            SaveFileDialog1.ShowDialog()
+            If SaveFileDialog1.ShowDialog() <> System.Windows.Forms.DialogResult.OK Then Exit Sub
             fname = SaveFileDialog1.FileName
             ' A blank file name ends the export without writing anything.
             If fname.Trim = "" Then Exit Sub
@@ -374,7 +374,11 @@ ByVal e As System.EventArgs)
                 If g_main_logo <> "" Then
                     ' A load error here is swallowed, and the picture box keeps whatever image it
                     ' already had.
-                    PictureBox1.Image = System.Drawing.Image.FromFile(g_main_logo)
+                    Dim oldimg As System.Drawing.Image = PictureBox1.Image
+                    Using loaded As System.Drawing.Image = System.Drawing.Image.FromFile(g_main_logo)
+                        PictureBox1.Image = New System.Drawing.Bitmap(loaded)
+                    End Using
+                    If oldimg IsNot Nothing AndAlso oldimg IsNot PictureBox2.Image Then oldimg.Dispose()
                 Else
                     ' When no logo path is set, the image from PictureBox2 is used instead.
                     PictureBox1.Image = PictureBox2.Image
