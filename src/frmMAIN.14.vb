@@ -344,7 +344,7 @@ Partial Public Class frmMAIN
         ' Example: an order label of "*NEW*" with quote "15" updates quote 15, and an order label
         ' of "1024" updates order 1024.
         If lblORDER_NO.Text = "*NEW*" Then
-            If CDbl(lblQUOTE_NO.Text) * 1 > 0 Then
+            If Val(lblQUOTE_NO.Text) * 1 > 0 Then
                 modifyValue = Val(lblQUOTE_NO.Text) * 1
                 wkstr = "update pos_quote set source_id=" & Val(lblSource_Id.Text) & " where quote_no=" & modifyValue
                 DO_QUERY(wkstr, "")
@@ -503,7 +503,7 @@ Partial Public Class frmMAIN
         Dim wkstr As String = INIRead(g_inifile, "ACCESS", "BACKUPPATH")
         If Trim(wkstr) <> "" Then FolderBrowserDialog1.SelectedPath = wkstr
         FolderBrowserDialog1.Description = "Select Database Backup Location..."
-        FolderBrowserDialog1.ShowDialog()
+        If FolderBrowserDialog1.ShowDialog() <> System.Windows.Forms.DialogResult.OK Then Exit Sub
         file_path = FolderBrowserDialog1.SelectedPath.ToString.Trim
 
         ' An empty path ends the backup before anything is saved or copied.
