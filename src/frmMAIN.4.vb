@@ -509,7 +509,7 @@ Partial Public Class frmMAIN
         Me.MenuItem7.Text = "-"
         'mnuQUIT
         Me.mnuQUIT.Index = 4
-        Me.mnuQUIT.Shortcut = System.Windows.Forms.Shortcut.CtrlX
+        Me.mnuQUIT.Shortcut = System.Windows.Forms.Shortcut.CtrlShiftX
         Me.mnuQUIT.Text = "Quit POS Pro Shop"
         'mnuMAINOPTIONS
         Me.mnuMAINOPTIONS.Index = 1
@@ -537,11 +537,11 @@ Partial Public Class frmMAIN
         Me.mnuPRINT.Text = "Print Order"
         'mnuEditCustomer
         Me.mnuEditCustomer.Index = 5
-        Me.mnuEditCustomer.Shortcut = System.Windows.Forms.Shortcut.CtrlC
+        Me.mnuEditCustomer.Shortcut = System.Windows.Forms.Shortcut.CtrlShiftC
         Me.mnuEditCustomer.Text = "Edit Customer"
         'mnuVOID
         Me.mnuVOID.Index = 6
-        Me.mnuVOID.Shortcut = System.Windows.Forms.Shortcut.CtrlV
+        Me.mnuVOID.Shortcut = System.Windows.Forms.Shortcut.CtrlShiftV
         Me.mnuVOID.Text = "Void Order"
         'mnuSAVEQUOTE
         Me.mnuSAVEQUOTE.Index = 7
