@@ -267,15 +267,15 @@ Partial Public Class frmMAIN
             ' A count above zero means at least one row; only the first row is used.
             If SQL_DATATABLE(dt, "SELECT * FROM POS_SETTINGS", usedb, "") > 0 Then
                 dr = dt.Rows(0)
-                ltaxrate = dr("TAXRATE")
+                If Not IsDBNull(dr("TAXRATE")) Then ltaxrate = dr("TAXRATE")
                 g_taxrate = ltaxrate
                 g_eventcode = FN(dr("EVENTCODE"))
                 g_legalese = FN(dr("SALE_LEGAL_MEMO"))
                 g_legalese_category = FN(dr("SALE_LEGAL_CATEGORY"))
-                g_delivery_fee = dr("DELIVERY_FEE")
+                If Not IsDBNull(dr("DELIVERY_FEE")) Then g_delivery_fee = dr("DELIVERY_FEE")
                 g_delivery_category = FN(dr("DELIVERY_CATEGORY"))
-                g_trip_fee = dr("TRIP_FEE")
-                g_service_fee = dr("SERVICE_FEE")
+                If Not IsDBNull(dr("TRIP_FEE")) Then g_trip_fee = dr("TRIP_FEE")
+                If Not IsDBNull(dr("SERVICE_FEE")) Then g_service_fee = dr("SERVICE_FEE")
                 ' SETTINGS is a flag string: "S" anywhere marks services tax-exempt and "M" marks
                 ' misc, so "SM" sets both and an empty value sets neither.
                 o = FN(dr("SETTINGS"))
