@@ -92,6 +92,8 @@ Partial Public Class frmMAIN
 
 
             lblCUSTOMER_ID.Text = row("CUSTOMER_ID")
+            txtFIRSTNAME.Text = ""
+            txtLASTNAME.Text = ""
             txtADDRESS.Text = ""
             txtCITY.Text = ""
             txtSTATE.Text = ""
@@ -117,6 +119,7 @@ Partial Public Class frmMAIN
             Me.lblTAX_EXEMPT_MISC.Text = FN(row("TAX_EXEMPT_MISC"))
             Me.lblDELIVERY_CATEGORY.Text = FN(row("DELIVERY_CATEGORY"))
             txtSTORE_NAME.Text = FN(row("STORE_CODE"))
+            txtDISCOUNT_RATE.Text = "0.00"
             ' A failure here is skipped silently; lblDISCOUNT is overwritten with the formatted
             ' DISCOUNT a few lines below in any case.
             Try
