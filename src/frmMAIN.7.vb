@@ -492,10 +492,12 @@ Partial Public Class frmMAIN
             Next
 
             SO_ID = 21
-            ' A failed detail save is logged only; the lock is still released and the success
-            ' message still shows.
+            ' A failed detail save is logged, the lock is released and the save is abandoned
+            ' with the result still False.
             If SQL_DATAUPDATE(DT, "SELECT * FROM POS_ORDERS_DETAIL WHERE ORDER_NO=" & ON1, usedb, SO_ID) = -1 Then
                 LOG_ERROR("err saving detail Line #: " & SO_ID)
+                UNLOCK("SAVE_ORDER")
+                Exit Function
             End If
 
             ' The lock is released before the message boxes, so other saves are not held up while
