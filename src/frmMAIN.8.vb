@@ -46,7 +46,11 @@ Partial Public Class frmMAIN
         Next
         ' The fee is added once per order, however many rows fall in delivery categories.
         If requireshipping Then
-            shiptotal = txtSHIPPING_FEE.Text
+            Try
+                shiptotal = CDbl(txtSHIPPING_FEE.Text)
+            Catch
+                shiptotal = 0.0
+            End Try
         End If
 
         giftcertamt = 0.0
@@ -67,7 +71,7 @@ Partial Public Class frmMAIN
                         If lblTAX_EXEMPT_SERVICE.Text = "Y" Then
                             ' A row counts as a service when either its UPC_SCAN or its category
                             ' is SERVICE.
-                            If Cart.Rows(Ctrl).Item("UPC_SCAN") = "SERVICE" Or FN(UCase(Cart.Rows(Ctrl).Item("CATEGORY"))) = "SERVICE" Then
+                            If Cart.Rows(Ctrl).Item("UPC_SCAN") = "SERVICE" Or UCase(FN(Cart.Rows(Ctrl).Item("CATEGORY"))) = "SERVICE" Then
                                 ltotalservice += Cart.Rows(Ctrl).Item("TOTAL_PRICE")
                             End If
                         End If
@@ -135,7 +139,7 @@ Partial Public Class frmMAIN
         If Not txtPAYTYPE.Text = "Invoiced" Then
             lPaid = ltotal
         End If
-        lblTOTAL_DUE.Text = Format((ltotal - Math.Abs(lPaid)), "Currency")
+        lblTOTAL_DUE.Text = Format((ltotal - lPaid), "Currency")
 
         ' Both buttons are re-evaluated on every recalculation, so they stay disabled until a user
         ' is logged on.
@@ -170,10 +174,10 @@ Partial Public Class frmMAIN
             For iRow = 0 To Cart.Rows.Count - 1
                 If Not Cart.Rows(iRow).RowState = DataRowState.Deleted Then
                     Try
-                        ' Missing quantity becomes 1 and missing prices become 0 before
-                        ' multiplying. DISC_RATE gets no default, so a null there ends the row in
-                        ' the Catch with its old totals.
+                        ' Missing quantity becomes 1 and missing prices and discount rate become 0
+                        ' before multiplying.
                         If IsDBNull(Cart.Rows(iRow).Item("QTY")) Then Cart.Rows(iRow).Item("QTY") = 1
+                        If IsDBNull(Cart.Rows(iRow).Item("DISC_RATE")) Then Cart.Rows(iRow).Item("DISC_RATE") = 0.0
                         If IsDBNull(Cart.Rows(iRow).Item("RET_PRICE")) Then Cart.Rows(iRow).Item("RET_PRICE") = 0.0
                         If IsDBNull(Cart.Rows(iRow).Item("PRICE")) Then Cart.Rows(iRow).Item("PRICE") = 0.0
                         grossitemamount = Cart.Rows(iRow).Item("PRICE") * Cart.Rows(iRow).Item("QTY")
