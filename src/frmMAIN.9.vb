@@ -64,6 +64,7 @@ found:
             CART_FOCUS(upc_scan)
             CART_CALCITEMTOTAL()
             CALC_TOTALS()
+            g_changed = True
             GoTo end_here
 
 dont_exist:
@@ -136,6 +137,7 @@ dont_exist:
                 frm.txtPRICE.Text = 0
 
                 frm.ShowDialog()
+                frm.Dispose()
 
 
                 If g_option = "OK" Then
@@ -151,7 +153,7 @@ dont_exist:
                     Dr("DISC_RATE") = g_discrate
                     Dr("PRICE") = g_price
                     Dr("COST") = g_cost
-                    Dr("QTY") = 1
+                    Dr("QTY") = p_qty
                     Dr("TOTAL_PRICE") = Dr("QTY") * Dr("PRICE") * ((100 - Dr("DISC_RATE")) / 100)
                     Dr("RET_TOTAL_PRICE") = Dr("QTY") * Dr("RET_PRICE") * ((100 - Dr("DISC_RATE")) / 100)
 
@@ -292,6 +294,7 @@ end_here:
                     frm.txtRET_PRICE.Text = Format(Cart.Rows(i).Item("RET_PRICE"), "Currency")
                     frm.txtPRICE.Text = Format(Cart.Rows(i).Item("PRICE"), "Currency")
                     frm.ShowDialog()
+                    frm.Dispose()
 
                     Cart.Rows(i).Item("PTYPE") = PROPER(g_ptype)
                     Cart.Rows(i).Item("QTY") = g_qty
