@@ -674,6 +674,7 @@ Partial Public Class frmREPORT
         frmREPORTGRID_instance.txtSQLTEXT.Text = SQL
         frmREPORTGRID_instance.txtSQLTEXT2.Text = SQL2
         frmREPORTGRID_instance.ShowDialog()
+        frmREPORTGRID_instance.Dispose()
 
         ' A positive g_get_order after the grid closes also closes this dialog, and Closing still
         ' saves the settings.
