@@ -23,10 +23,10 @@ Partial Public Class frmREPORT
     ''' </summary>
     Private Sub PrintDocument1_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles pdEOD_ORDERTOTALS.PrintPage
         Dim cptr, chkPTR, ccPTR, gcPTR, invPTR, finPTR, recPTR, mcheck_count As Integer
-        Dim cash_amt, check_amt, mcheck_amt, cc_amt, reccc_amt, invoiced_amt, financing_amt, gift_cert_amt, half_cash_cc_amt As Single
-        Dim don_cash_amt, don_check_amt, don_cc_amt, donation_total, church_cash_amt, church_check_amt, church_cc_amt, church_total As Single
-        Dim cash_check_amt, mail_phone_amt, gc_redeemed, taxes_received, void_amt_total, total_orders, average_sale As Single
-        Dim total_cash, total_check, total_cc, cost_of_goods, gift_card_amount, deposit_amount As Single
+        Dim cash_amt, check_amt, mcheck_amt, cc_amt, reccc_amt, invoiced_amt, financing_amt, gift_cert_amt, half_cash_cc_amt As Double
+        Dim don_cash_amt, don_check_amt, don_cc_amt, donation_total, church_cash_amt, church_check_amt, church_cc_amt, church_total As Double
+        Dim cash_check_amt, mail_phone_amt, gc_redeemed, taxes_received, void_amt_total, total_orders, average_sale As Double
+        Dim total_cash, total_check, total_cc, cost_of_goods, gift_card_amount, deposit_amount As Double
         Dim sub_total As Double = 0
         Dim tax_exempt_total As Double = 0
         Dim sales_tax_charged As Double = 0
@@ -63,12 +63,17 @@ Partial Public Class frmREPORT
         Try
             If g_main_nologo = False Then
                 If g_main_logo <> "" Then
-                    PictureBox1.Image = Image.FromFile(g_main_logo)
+                    Dim old_logo As Image = PictureBox1.Image
+                    Using loaded_logo As Image = Image.FromFile(g_main_logo)
+                        PictureBox1.Image = New Bitmap(loaded_logo)
+                    End Using
+                    If old_logo IsNot Nothing Then old_logo.Dispose()
                 End If
                 ' When g_main_logo is empty, no file is loaded and whatever image PictureBox1
                 ' already holds is printed.
-                Dim bm As New Bitmap(PictureBox1.Image)
-                e.Graphics.DrawImage(bm, 75, 20)
+                Using bm As New Bitmap(PictureBox1.Image)
+                    e.Graphics.DrawImage(bm, 75, 20)
+                End Using
                 logo_printed = True
             Else
                 PictureBox1.Visible = False
@@ -415,7 +420,7 @@ Partial Public Class frmREPORT
         cash_check_received_text = Format(cash_check_received, "$#,###,##0.00")
         ' The half-cash/half-card bucket is counted here in full as card money, not split between
         ' cash and card.
-        card_received = cc_amt + reccc_amt + half_cash_cc_amt
+        card_received = cc_amt + reccc_amt + half_cash_cc_amt + don_cc_amt
         card_received_text = Format(card_received, "$#,###,##0.00")
         total_received = cash_check_received + card_received
         total_received_text = Format(total_received, "$#,###,##0.00")
@@ -520,6 +525,8 @@ Partial Public Class frmREPORT
         ' No further page is requested, so anything drawn below the printable area is not
         ' continued.
         e.HasMorePages = False
+        br_reg.Dispose() : br_bold.Dispose() : br_18n.Dispose() : br_10.Dispose()
+        br_12.Dispose() : br_14.Dispose() : br_16.Dispose() : br_20.Dispose()
     End Sub
 #End Region
 
