@@ -353,15 +353,16 @@ Public Class frmSELCUST
         ' Only the rows in the current filtered and sorted view are written, not every loaded
         ' customer.
         For Each myDataRowView As DataRowView In dt.DefaultView
-            ' Double quotes are removed from each value and fields are joined with plain commas.
-            fdtxt = fdtxt & Replace(FN(myDataRowView("CUST_LASTNAME")), """", "") & ","
-            fdtxt = fdtxt & Replace(FN(myDataRowView("CUST_FIRSTNAME")), """", "") & ","
-            fdtxt = fdtxt & Replace(FN(myDataRowView("CUST_ADDRESS")), """", "") & ","
-            fdtxt = fdtxt & Replace(FN(myDataRowView("CUST_CITY")), """", "") & ","
-            fdtxt = fdtxt & Replace(FN(myDataRowView("CUST_STATE")), """", "") & ","
-            fdtxt = fdtxt & Replace(FN(myDataRowView("CUST_ZIP")), """", "") & ","
-            fdtxt = fdtxt & Replace(FN(myDataRowView("CUST_PHONE")), """", "") & ","
-            fdtxt = fdtxt & Replace(FN(myDataRowView("CUST_EMAIL")), """", "") & vbNewLine
+            ' Double quotes are removed from each value, and each field is wrapped in double
+            ' quotes and joined with commas.
+            fdtxt = fdtxt & """" & Replace(FN(myDataRowView("CUST_LASTNAME")), """", "") & ""","
+            fdtxt = fdtxt & """" & Replace(FN(myDataRowView("CUST_FIRSTNAME")), """", "") & ""","
+            fdtxt = fdtxt & """" & Replace(FN(myDataRowView("CUST_ADDRESS")), """", "") & ""","
+            fdtxt = fdtxt & """" & Replace(FN(myDataRowView("CUST_CITY")), """", "") & ""","
+            fdtxt = fdtxt & """" & Replace(FN(myDataRowView("CUST_STATE")), """", "") & ""","
+            fdtxt = fdtxt & """" & Replace(FN(myDataRowView("CUST_ZIP")), """", "") & ""","
+            fdtxt = fdtxt & """" & Replace(FN(myDataRowView("CUST_PHONE")), """", "") & ""","
+            fdtxt = fdtxt & """" & Replace(FN(myDataRowView("CUST_EMAIL")), """", "") & """" & vbNewLine
             intCount = intCount + 1
             lblstatus.Text = "Exporting: " & intCount & " - " & dt.DefaultView.Count
             ' DoEvents keeps the progress label repainting; any input it lets through is blocked
@@ -377,7 +378,7 @@ Public Class frmSELCUST
 
         If dlg.ShowDialog() = DialogResult.OK Then
             Dim File As String = dlg.FileName
-            Dim sw As Object
+            Dim sw As Object = Nothing
 
             Try
                 sw = New IO.StreamWriter(File, False)
@@ -387,6 +388,12 @@ Public Class frmSELCUST
                 sw.Close()
                 MsgBox("Customer List Exported To: " & File)
             Catch ex As Exception
+                If Not sw Is Nothing Then
+                    Try
+                        sw.Close()
+                    Catch
+                    End Try
+                End If
                 MsgBox(ex.Message)
             End Try
             ' Both branches clear the flag and re-enable the button, whether the user saves or
