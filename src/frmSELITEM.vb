@@ -463,21 +463,21 @@ Public Class frmSELITEM
         Dim OUTPUT_LINE As String
         OUTPUT_LINE = ""
 
-        OUTPUT_LINE = OUTPUT_LINE & "LastName,FirstName,Address,City,State,Zip,Phone,Email" & vbCrLf
+        OUTPUT_LINE = OUTPUT_LINE & "Product Name,Manufacturer,Category,UPC Scan,Retail Price,Our Price,Disc Rate,Disc Price" & vbCrLf
 
         Dim mytotalcount As Long
         mytotalcount = 0
         For Each row As DataRowView In dt.DefaultView
             ' Double quotes are removed from each field before it is wrapped in quotes, so a field
             ' value cannot end its quoted column early.
-            OUTPUT_LINE = OUTPUT_LINE & """" & Replace(FN(row("CUST_LASTNAME")), """", "") & """" & ","
-            OUTPUT_LINE = OUTPUT_LINE & """" & Replace(FN(row("CUST_FIRSTNAME")), """", "") & """" & ","
-            OUTPUT_LINE = OUTPUT_LINE & """" & Replace(FN(row("CUST_ADDRESS")), """", "") & """" & ","
-            OUTPUT_LINE = OUTPUT_LINE & """" & Replace(FN(row("CUST_CITY")), """", "") & """" & ","
-            OUTPUT_LINE = OUTPUT_LINE & """" & Replace(FN(row("CUST_STATE")), """", "") & """" & ","
-            OUTPUT_LINE = OUTPUT_LINE & """" & Replace(FN(row("CUST_ZIP")), """", "") & """" & ","
-            OUTPUT_LINE = OUTPUT_LINE & """" & Replace(FN(row("CUST_PHONE")), """", "") & """" & ","
-            OUTPUT_LINE = OUTPUT_LINE & """" & Replace(FN(row("CUST_EMAIL")), """", "") & """" & vbCrLf
+            OUTPUT_LINE = OUTPUT_LINE & """" & Replace(FN(row("TITLE")), """", "") & """" & ","
+            OUTPUT_LINE = OUTPUT_LINE & """" & Replace(FN(row("AUTHOR")), """", "") & """" & ","
+            OUTPUT_LINE = OUTPUT_LINE & """" & Replace(FN(row("CATEGORY")), """", "") & """" & ","
+            OUTPUT_LINE = OUTPUT_LINE & """" & Replace(FN(row("INVCTL")), """", "") & """" & ","
+            OUTPUT_LINE = OUTPUT_LINE & """" & Replace(FD(row("RETAIL")), """", "") & """" & ","
+            OUTPUT_LINE = OUTPUT_LINE & """" & Replace(FD(row("PRICE")), """", "") & """" & ","
+            OUTPUT_LINE = OUTPUT_LINE & """" & Replace(FD(row("DISCRATE")), """", "") & """" & ","
+            OUTPUT_LINE = OUTPUT_LINE & """" & Replace(FD(row("DISC_PRICE")), """", "") & """" & vbCrLf
 
 
             mytotalcount = mytotalcount + 1
