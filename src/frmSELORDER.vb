@@ -225,14 +225,14 @@ Public Class frmSELORDER
         If optDATERANGE.Checked Then
             ' With All checked, date-range mode adds no date condition and lists every order.
             If chkAllDates.Checked = False Then
-                sql = sql & " AND A.ORDER_DATE >=#" & fromdate & "#"
-                sql = sql & " AND A.ORDER_DATE <#" & todate & "#"
+                sql = sql & " AND A.ORDER_DATE >=#" & Format(fromdate, "MM\/dd\/yyyy") & "#"
+                sql = sql & " AND A.ORDER_DATE <#" & Format(todate, "MM\/dd\/yyyy") & "#"
             End If
         End If
         If optORDERNO.Checked Then
             ' The order-number and customer filters turn the control text into a Long before
             ' adding it to the SQL, so only a number can reach the query text.
-            sql = sql & " AND A.ORDER_NO =" & CLng(Me.txtORDER_NO.Text) & " "
+            sql = sql & " AND A.ORDER_NO =" & CLng(Val(Me.txtORDER_NO.Text)) & " "
         End If
         If optCUSTOMER.Checked Then
             sql = sql & " AND A.CUSTOMER_ID =" & CLng(Me.lblCUSTOMER_ID.Text) & " "
@@ -429,7 +429,7 @@ Public Class frmSELORDER
         Try
             ' Any error while selecting the row is ignored, so a failed selection leaves the list
             ' loaded with nothing highlighted.
-            If loc_row_chk > 0 Then
+            If loc_row_chk >= 0 Then
                 DataGrid1.Select(loc_row_chk)
                 DataGrid1.CurrentRowIndex = loc_row_chk
             End If
@@ -643,6 +643,7 @@ Public Class frmSELORDER
                     cnt = z + 1
                     e.Graphics.DrawString("Page " & p_printcurpage, n2_font, Brushes.Black, 375, 1010)
                     p_printcurpage = p_printcurpage + 1
+                    n_font.Dispose() : b_font.Dispose() : t_font.Dispose() : n_font8.Dispose() : n2_font.Dispose() : u_font.Dispose() : rowheader_font.Dispose()
                     Exit Sub
                 End If
             Next
@@ -663,6 +664,7 @@ Public Class frmSELORDER
         e.Graphics.DrawString(sch2, rowheader_font, Brushes.Black, RJ(e, sch2, rowheader_font, k + 10), h)
         e.Graphics.DrawString("Page " & p_printcurpage, n2_font, Brushes.Black, 375, 1010)
         e.HasMorePages = False
+        n_font.Dispose() : b_font.Dispose() : t_font.Dispose() : n_font8.Dispose() : n2_font.Dispose() : u_font.Dispose() : rowheader_font.Dispose()
     End Sub
 
     ''' <summary>
@@ -809,7 +811,7 @@ Public Class frmSELORDER
         For Each drv In dt.DefaultView
             For t = 1 To print_field_count
                 Try
-                    tstr = tstr & """" & drv.Item(print_field_mappingname(t)) & Chr(34) & ","
+                    tstr = tstr & """" & Replace("" & drv.Item(print_field_mappingname(t)), """", """""") & Chr(34) & ","
                 Catch Ex As Exception
                     tstr = tstr & """" & "" & """" & ","
                 End Try
