@@ -126,10 +126,10 @@ Public Class frmSELQUOTE
         sql = sql & "FROM POS_QUOTE A WHERE A.QUOTE_NO>0  "
         If optDATERANGE.Checked = True Then
             If chkAllDates.Checked = False Then
-                ' Dates go in as literals between # delimiters, written with CStr in the current
-                ' culture's date format.
-                sql = sql & " AND A.ORDER_DATE >=#" & CStr(sdate) & "#"
-                sql = sql & " AND A.ORDER_DATE <#" & CStr(edate) & "#"
+                ' Dates go in as literals between # delimiters, written month/day/year, the order
+                ' the database reads them in under any regional date format.
+                sql = sql & " AND A.ORDER_DATE >=#" & Format(sdate, "MM\/dd\/yyyy") & "#"
+                sql = sql & " AND A.ORDER_DATE <#" & Format(edate, "MM\/dd\/yyyy") & "#"
             End If
         End If
         If optCUSTOMER.Checked = True Then
@@ -516,6 +516,7 @@ Public Class frmSELQUOTE
                     cnt = i + 1
                     e.Graphics.DrawString("Page " & CStr(p_printcurpage), rpschar, Brushes.Black, 375, 1010)
                     p_printcurpage = p_printcurpage + 1
+                    rpfont.Dispose() : rpbold.Dispose() : rpbig.Dispose() : rpsm.Dispose() : rpschar.Dispose() : rpschar2.Dispose() : rpschar3.Dispose()
                     Exit Sub
                 End If
 
@@ -538,6 +539,7 @@ Public Class frmSELQUOTE
 
 
         e.HasMorePages = False
+        rpfont.Dispose() : rpbold.Dispose() : rpbig.Dispose() : rpsm.Dispose() : rpschar.Dispose() : rpschar2.Dispose() : rpschar3.Dispose()
 
     End Sub
 
