@@ -119,7 +119,7 @@ Public Class frmSOURCES
 
     Private Sub cmdSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSave.Click
         save_changes()
-        lchanges = False
+        If lchanges = True Then Exit Sub
         MsgBox("Changes Saved!", , "Message")
     End Sub
     Private Sub save_changes()
@@ -143,11 +143,14 @@ Public Class frmSOURCES
                     newid += 1
                 End If
             Next
-            da.SelectCommand.Connection.ConnectionString = mdbconn
-            da.SelectCommand.CommandText = "SELECT * FROM POS_SOURCE WHERE source_id=-1"
-            Dim cb As New OleDb.OleDbCommandBuilder(da)
-            da.Update(dt)
-            UNLOCK("SAVE_SOURCE")
+            Try
+                da.SelectCommand.Connection.ConnectionString = mdbconn
+                da.SelectCommand.CommandText = "SELECT * FROM POS_SOURCE WHERE source_id=-1"
+                Dim cb As New OleDb.OleDbCommandBuilder(da)
+                da.Update(dt)
+            Finally
+                UNLOCK("SAVE_SOURCE")
+            End Try
         End If
         lchanges = False
     End Sub
