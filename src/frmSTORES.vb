@@ -193,10 +193,11 @@ Partial Public Class frmSTORES
             Exit Sub
         End If
 
+        ' Set here so that it is still True if the Access path leaves save_changes early
+        ' without writing.
+        lchanges = True
         save_changes()
-        ' Cleared here as well as inside save_changes, because the Access path can leave
-        ' save_changes early.
-        lchanges = False
+        If lchanges = True Then Exit Sub
         MsgBox("Changes Saved!", , "Message")
     End Sub
     ''' <summary>
@@ -209,7 +210,7 @@ Partial Public Class frmSTORES
         Dim custID As Long
         If usedb = "SQLSERVER" Then
             das.SelectCommand.Connection.ConnectionString = sqlconn  ' set connect string
-            das.SelectCommand.CommandText = "SELECT * FROM POS_STORES WHERE source_id=-1" ' set select string
+            das.SelectCommand.CommandText = "SELECT * FROM POS_STORES WHERE store_id=-1" ' set select string
             ' The builder must exist before Update, because it supplies the adapter's missing
             ' commands even though it is never referenced again.
             Dim cb As New SqlClient.SqlCommandBuilder(das)          ' need this to auto build the other sql
@@ -230,13 +231,16 @@ Partial Public Class frmSTORES
                 End If
             Next
 
-            da.SelectCommand.Connection.ConnectionString = mdbconn  ' set connect string
-            da.SelectCommand.CommandText = "SELECT * FROM POS_STORES WHERE store_id=-1" ' set select string
-            Dim cb As New OleDb.OleDbCommandBuilder(da)          ' need this to auto build the other sql
-            da.Update(dt)
-            ' The lock is released only after Update, so allocating IDs and inserting the rows
-            ' both happen while it is held.
-            UNLOCK("SAVE_STORE")
+            Try
+                da.SelectCommand.Connection.ConnectionString = mdbconn  ' set connect string
+                da.SelectCommand.CommandText = "SELECT * FROM POS_STORES WHERE store_id=-1" ' set select string
+                Dim cb As New OleDb.OleDbCommandBuilder(da)          ' need this to auto build the other sql
+                da.Update(dt)
+            Finally
+                ' The lock is released only after Update, so allocating IDs and inserting the rows
+                ' both happen while it is held.
+                UNLOCK("SAVE_STORE")
+            End Try
         End If
 
         lchanges = False
