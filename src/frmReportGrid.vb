@@ -1068,7 +1068,7 @@ Public Class frmReportGrid
                 ' Each value is quoted. If reading a field throws, an empty field is written so
                 ' the columns stay aligned.
                 Try
-                    samevar = samevar & """" & drvrow.Item(print_field_mappingname(j)) & Chr(34) & ","
+                    samevar = samevar & """" & Replace("" & drvrow.Item(print_field_mappingname(j)), """", """""") & Chr(34) & ","
                 Catch ex As Exception
                     samevar = samevar & ","
                 End Try
