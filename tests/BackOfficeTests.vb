@@ -68,6 +68,13 @@ Public Class BackOfficeTests
         Assert.Equal("BALL9 PRODUCT BALLS Blue Ball 90 40 7  Y|GIFTCARD GIFTCARD  Gift Card 0 0 0 Y N",
                      Text("SELECT INVCTL, PTYPE, CATEGORY, TITLE, PRICE, COST, IN_STOCK, GIFT_CARD, ISDELETED FROM POS_PRODUCTS WHERE TABLE_ID<10"))
         Assert.Equal("BALL9 NEW_ITEM 5|BALL9 EDIT_ITEM 4|GIFTCARD NEW_ITEM 0", Text("SELECT INVCTL, ADJUST_TYPE, ADJUST_QTY FROM POS_INVENTORY_LOG ORDER BY TABLE_ID"))
+        Work(AddressOf main.mnuEditProductInventory.PerformClick, Sub(f)
+            Dim e As frmEditInv = f ' an item that came with no log entry of its own
+            e.txtinvctl.Text = "X11"
+            GetType(Control).GetMethod("OnLostFocus", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(e.txtinvctl, {EventArgs.Empty})
+            e.txtdescription.Text = "Glove" : e.txtinstock.Text = "4" : e.cmdSave.PerformClick()
+            Assert.Equal("4", e.txtinstock.Text)
+        End Sub)
     End Sub
 
     <Fact>
@@ -144,6 +151,9 @@ Public Class BackOfficeTests
         Work(AddressOf main.mnuSETUPDB.PerformClick, Sub(f)
             Dim d As frmDBSETUP = f
             Assert.Equal("PosData.MDB", d.txtAccessPath.Text)
+            Answer(Keep(Press("Cancel")), Keep(Press("Cancel")))
+            d.cmdLocate.PerformClick() : d.cmdLocate2.PerformClick()
+            Assert.Equal("PosData.MDB ", d.txtAccessPath.Text & " " & d.txtRENVIRELProShopDb.Text)
             d.txtAccessPath.Text = "/data/Pos.mdb"
             d.txtRENVIRELProShopDb.Text = "/data/bpdata.mdb"
             ' OK ends the program after its writes (End); the test stops it where the window is disposed.
@@ -192,6 +202,8 @@ Public Class BackOfficeTests
         main.mnuBackupDatabase.PerformClick()
         demoversion = False
         INIWrite(g_inifile, "ACCESS", "BACKUPPATH", target)
+        Answer(Keep(Press("Cancel")))
+        main.mnuBackupDatabase.PerformClick()
         Answer(Keep(Press("OK")))
         ' back_it_up copies the database from the program's folder: here, the test runner's.
         Dim db As String = Path.Combine(Application.StartupPath, "PosData.MDB")

@@ -180,6 +180,8 @@ Public Module Kit
         If Form.ActiveForm IsNot top AndAlso Waited < 40 Then Waited += 1 : Exit Sub
         Waited = 0
         Seen.Add(top)
+        ' A dialog component hides its window and shows the same one the next time.
+        AddHandler top.VisibleChanged, Sub() If Not top.Visible Then Seen.Remove(top)
         Dim text As FieldInfo = top.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
         If text IsNot Nothing Then Messages.Add(CStr(text.GetValue(top)))
         If Pending.Count > 0 Then

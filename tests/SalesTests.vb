@@ -26,6 +26,9 @@ Public Class SalesTests
         Assert.Equal("2 62 6.2 15 4.86 75.66 Check 1234 1 " & Today.AddDays(-1).ToString(), Q("SELECT CUSTOMER_ID,SUBTOTAL,DISCOUNT,SHIPPING,TAX,TOTAL,PAY_TYPE,PAY_TYPE_DETAILS,SOURCE_ID,ORDER_DATE FROM POS_ORDERS WHERE ORDER_NO=1"))
         Assert.Equal("111 2 40 SERVICE 1 10 MISC 1 5 CREDIT -1 -3 PACK 1 4 BASKET 1 6", Q("SELECT UPC_SCAN,QTY,TOTAL_PRICE FROM POS_ORDERS_DETAIL WHERE ORDER_NO=1 ORDER BY TABLE_ID"))
         Assert.Equal("SMITH ANN", Q("SELECT CUST_LASTNAME,CUST_FIRSTNAME FROM POS_CUSTOMERS WHERE CUSTOMER_ID=2"))
+        Scan(m, "111") ' one more of a line already there
+        Answer(Press("No")) : m.cmdNEW_ORDER.PerformClick()
+        Assert.Equal("Changes were made, would you like to save these changes to this sales order?", Messages.Last())
     End Sub
 
     <Fact>
@@ -188,6 +191,7 @@ Public Class SalesTests
         Product("111", "BALL", 20) : GiftCardProduct()
         m.mnuVOID.PerformClick()
         SellCard(m, "GC1", "25") : Scan(m, "111") : NewCustomer(m, "ADAMS", "A") : m.cmdSAVE_ORDER.PerformClick()
+        m.txtLASTNAME.Focus() : Chord(m.txtLASTNAME, Keys.Control Or Keys.V) ' a paste
         Answer(Press("Yes"))
         m.mnuVOID.PerformClick()
         Assert.Equal("V VOID VOID Y ** VOID **", Q("SELECT ORDER_STATUS FROM POS_ORDERS") & " " & Q("SELECT UPLOAD_STATUS FROM POS_ORDERS_DETAIL") & " " & Q("SELECT ISDELETED FROM POS_GIFTCARDS") & " " & m.lblVOIDED.Text)
@@ -210,6 +214,8 @@ Public Class SalesTests
         NewCustomer(m, "SMITH", "ANN") : m.cmdSAVE_ORDER.PerformClick()
         Assert.Equal("20 15 N Invoiced", Q("SELECT TOTAL,TOTAL_DUE,PAID_IN_FULL,PAY_TYPE FROM POS_ORDERS"))
         Assert.Equal("CHECK - PAID: " & Format(Now, "MM/dd/yyyy"), Q("SELECT DESCRIPTION FROM POS_ORDERS_DETAIL WHERE UPC_SCAN='DEPOSIT'"))
+        m.cmdNEW_ORDER.PerformClick() : m.txtPAYTYPE.Text = "Cash" : Manual(m, "CREDIT", "10", "Return")
+        Assert.Equal("$0.00", m.lblTOTAL_DUE.Text) ' a refund paid out in cash
     End Sub
 
     <Fact>
@@ -459,6 +465,11 @@ Public Class SalesTests
     Private Shared Sub Send(ByVal window As IntPtr, ByVal msg As Integer, ByVal wparam As Integer, ByVal lparam As Integer)
         Dim type As Type = Xplat.Assembly.GetType("System.Windows.Forms.Msg")
         Xplat.GetMethod("SendMessage", BindingFlags.NonPublic Or BindingFlags.Static, Nothing, {GetType(IntPtr), type, GetType(IntPtr), GetType(IntPtr)}, Nothing).Invoke(Nothing, {window, [Enum].ToObject(type, msg), New IntPtr(wparam), New IntPtr(lparam)})
+    End Sub
+
+    ''' <summary>A key with Ctrl or Shift held, as the focused control's key handling gets it from the keyboard.</summary>
+    Private Shared Sub Chord(ByVal c As Control, ByVal k As Keys)
+        c.GetType().GetMethod("ProcessCmdKey", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {Message.Create(c.Handle, &H100, New IntPtr(k And Keys.KeyCode), IntPtr.Zero), k})
     End Sub
 
     Private Shared Sub PickDate(ByVal m As frmMAIN, ByVal d As Date)
