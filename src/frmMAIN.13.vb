@@ -43,12 +43,12 @@ Handles txtEXP_DATE.TextChanged
 
 
         ' The form asks about saving only when something was edited and saving is allowed, because
-        ' cmdSAVE_ORDER is disabled while no user is logged in. Style 260 is Yes/No with the
-        ' second button as the default, so pressing Enter answers No.
+        ' cmdSAVE_ORDER is disabled while no user is logged in. No is the default button, so
+        ' pressing Enter answers No.
         If g_changed Then
             If cmdSAVE_ORDER.Enabled Then
                 Dim retval As Microsoft.VisualBasic.MsgBoxResult
-                retval = MsgBox("Changes were made, would you like to save these changes to this sale order?", 260, "Save Changes")
+                retval = MsgBox("Changes were made, would you like to save these changes to this sale order?", MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2, "Save Changes")
                 If retval = MsgBoxResult.Yes Then
                     ' If the save fails, the close is cancelled and the method returns early, so
                     ' ARCHIVE_DATA does not run and the form stays open with its data.

@@ -21,11 +21,11 @@ Partial Public Class frmMAIN
         If demoversion_key <> "QWERTY" Then
             demoversion = True
         End If
-        ' The save prompt appears only if there are changes and saving is possible; 4 + 256 gives
-        ' Yes/No buttons with No as the default; answering No drops the changes.
+        ' The save prompt appears only if there are changes and saving is possible; No is the
+        ' default button, and answering No drops the changes.
         If g_changed Then
             If cmdSAVE_ORDER.Enabled Then
-                If MsgBox("Changes were made, would you like to save these changes to this sales order?", 4 + 256, "POS Pro Shop") = MsgBoxResult.Yes Then
+                If MsgBox("Changes were made, would you like to save these changes to this sales order?", MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2, "POS Pro Shop") = MsgBoxResult.Yes Then
                     ' A failed save stops the load, so the current order stays on screen
                     ' unchanged.
                     If Not SAVE_ORDER() Then

@@ -38,9 +38,8 @@ Public Class frmSETTINGS
         Dim eCategory As Object
         Dim j As Object
 
-        ' MsgBox style 4 shows Yes/No buttons and 6 is the Yes result, so any other answer leaves
-        ' without saving anything.
-        If MsgBox("Are you sure you want to change these system settings?  Settings will be applied to any future sales orders.  Existing sales order will remain as is.", 4, "IMPORTANT!") <> 6 Then Exit Sub
+        ' Any answer but Yes leaves without saving anything.
+        If MsgBox("Are you sure you want to change these system settings?  Settings will be applied to any future sales orders.  Existing sales order will remain as is.", MsgBoxStyle.YesNo, "IMPORTANT!") <> MsgBoxResult.Yes Then Exit Sub
 
         sql = "SELECT * FROM POS_SETTINGS"
         dt.Columns.Clear()
