@@ -31,7 +31,7 @@ Public Class frmDELITEM
         Me.Close()
     End Sub
 
-    Private Sub frmSELITEM_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmDELITEM_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim sql As String
         Dim [partial] As Boolean = False
 
@@ -154,11 +154,11 @@ Public Class frmDELITEM
 
 
     Private Sub optSEARCHTITLE_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        frmSELITEM_Load(sender, e)
+        frmDELITEM_Load(sender, e)
     End Sub
 
     Private Sub optSEARCHAUTHOR_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        frmSELITEM_Load(sender, e)
+        frmDELITEM_Load(sender, e)
     End Sub
 
     Private Sub DataGrid1_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles DataGrid1.DoubleClick
@@ -203,7 +203,7 @@ Public Class frmDELITEM
             ' the load, which refetches from the database and drops pending tags.
             Case Keys.Space, Keys.Back
                 lblLIKE.Text = ""
-                frmSELITEM_Load(Nothing, Nothing)
+                frmDELITEM_Load(Nothing, Nothing)
                 Return True
         End Select
         Return MyBase.ProcessCmdKey(msg, keyData)

@@ -303,7 +303,7 @@ Partial Public Class frmMAIN
 
     End Sub
 
-    Private Sub MenuItem2_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuQUIT.Click
+    Private Sub mnuQUIT_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuQUIT.Click
 
         ' The save prompt needs changes, a logged-on user and an enabled save button, and its
         ' default button is No.

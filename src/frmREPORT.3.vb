@@ -13,7 +13,7 @@ Partial Public Class frmREPORT
     ''' restored here. Checking chkSpecificItem or chkFilterCustomer below therefore restores the
     ''' saved values without opening the item or customer selection dialogs.
     ''' </summary>
-    Private Sub frmDAILY_REPORT_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmREPORT_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         Dim FILLER As Object
 

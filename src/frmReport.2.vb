@@ -21,7 +21,7 @@ Partial Public Class frmREPORT
     ''' query. The results are added up in local variables, turned into currency text, and drawn row
     ''' by row down the page as ypos grows. The report is always one page.
     ''' </summary>
-    Private Sub PrintDocument1_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles pdEOD_ORDERTOTALS.PrintPage
+    Private Sub pdEOD_ORDERTOTALS_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles pdEOD_ORDERTOTALS.PrintPage
         Dim cptr, chkPTR, ccPTR, gcPTR, invPTR, finPTR, recPTR, mcheck_count As Integer
         Dim cash_amt, check_amt, mcheck_amt, cc_amt, reccc_amt, invoiced_amt, financing_amt, gift_cert_amt, half_cash_cc_amt As Double
         Dim don_cash_amt, don_check_amt, don_cc_amt, donation_total, church_cash_amt, church_check_amt, church_cc_amt, church_total As Double

@@ -183,7 +183,7 @@ Partial Public Class frmSTORES
     ''' <summary>
     ''' Resets the one-time flag so the first Activated event does the loading.
     ''' </summary>
-    Private Sub frmCOMPANY_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmSTORES_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         'variable beginform says wheter the form has acctivated or not, if not it runs the code and activates the form
         beginform = False
     End Sub
@@ -304,7 +304,7 @@ Partial Public Class frmSTORES
     ''' Yes saves and then closes, No closes and discards the staged changes, and Cancel keeps the
     ''' form open.
     ''' </summary>
-    Private Sub frmCOMPANY_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
+    Private Sub frmSTORES_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
         If lchanges = True Then
             Dim response
             response = MsgBox("Changes were made!  Would you like to save these changes before closing?", MsgBoxStyle.YesNoCancel, "POS Pro Shop")
