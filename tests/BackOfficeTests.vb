@@ -71,7 +71,7 @@ Public Class BackOfficeTests
         Work(AddressOf main.mnuEditProductInventory.PerformClick, Sub(f)
             Dim e As frmEditInv = f ' an item that came with no log entry of its own
             e.txtinvctl.Text = "X11"
-            GetType(Control).GetMethod("OnLostFocus", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(e.txtinvctl, {EventArgs.Empty})
+            Raise(e.txtinvctl, "OnLostFocus", EventArgs.Empty)
             e.txtdescription.Text = "Glove" : e.txtinstock.Text = "4" : e.cmdSave.PerformClick()
             Assert.Equal("4", e.txtinstock.Text)
         End Sub)

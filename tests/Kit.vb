@@ -149,6 +149,11 @@ Public Module Kit
         If err IsNot Nothing Then Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(err).Throw()
     End Sub
 
+    ''' <summary>Raises a control's event through its protected On method, such as OnLostFocus.</summary>
+    Public Sub Raise(ByVal c As Control, ByVal name As String, ByVal e As EventArgs)
+        c.GetType().GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Instance, Nothing, {e.GetType()}, Nothing).Invoke(c, {e})
+    End Sub
+
     ''' <summary>An answer that presses the button whose text or name is given.</summary>
     Public Function Press(ByVal button As String) As Action(Of Form)
         Return Sub(f) Click(f, button)

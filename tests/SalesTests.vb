@@ -482,10 +482,6 @@ Public Class SalesTests
         Raise(m.txtUPC_SCAN, "OnKeyDown", New KeyEventArgs(k))
     End Sub
 
-    Private Shared Sub Raise(ByVal c As Control, ByVal name As String, ByVal e As EventArgs)
-        c.GetType().GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Instance, Nothing, {e.GetType()}, Nothing).Invoke(c, {e})
-    End Sub
-
     ''' <summary>The cart lines: code x quantity = line total.</summary>
     Private Shared Function Lines(ByVal m As frmMAIN) As String
         Dim cart As DataTable = m.DataGrid1.DataSource
