@@ -201,7 +201,7 @@ Partial Public Class frmMAIN
         y_pos = y_pos + 2
 
         Dim p_printmaxpagey As Long = 867
-        Dim p_deposit As Double
+        Static p_deposit As Double
         ' On the first call only, all rows are walked once to count the pages for the "Page n - m"
         ' footer. Each row takes one line per wrapped description line, and the count starts at y
         ' 253. When y passes 867, the page count goes up and p_sum is stepped back by one. That
@@ -231,7 +231,8 @@ Partial Public Class frmMAIN
 
         ' The item area always starts at y 253, right under the heading rule, on every page.
         y_pos = 253
-        p_deposit = 0
+        ' The deposit sum runs over the whole job, so the last page knows of deposits on earlier pages.
+        If p_printcurpage = 1 Then p_deposit = 0
         Dim pcnt As Integer = Cart.Rows.Count
         If pcnt > 0 Then
             For pval As Integer = p_printcartpos To pcnt - 1

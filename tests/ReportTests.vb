@@ -202,6 +202,14 @@ Public Class ReportTests
             Assert.NotNull(made)
             Threading.Thread.Sleep(500)
             Assert.StartsWith("%PDF", File.ReadAllText(made).Substring(0, 4))
+            main.mnuNewOrder.PerformClick() : main.txtPAYTYPE.Text = "Invoiced"
+            Answer(Typed("5"), Typed("check"))
+            For Each c In "DEPOSIT L1 L2 L3 L4 L5 L6 L7 L8 L9 L10 L10".Split(" "c)
+                main.txtUPC_SCAN.Text = c : main.cmdALI.PerformClick()
+            Next
+            pg = Pages(main.PrintDocument1)
+            Assert.Equal(2, pg.Count)
+            Assert.Contains(Color.Red.ToArgb(), Px(pg(1))) ' Total After Deposit(s), for the deposit on page 1
         Finally
             If made IsNot Nothing Then File.Delete(made)
         End Try
