@@ -202,7 +202,7 @@ Module basMAIN
             g_renvirel_sync = "BOTHWAYS"
         End If
 
-        mdbconn = "Provider=Microsoft.Jet.OLEDB.4.0;Data source=" & mdbconn & ";Jet OLEDB:Database Password=YOUR_DB_PASSWORD;"
+        mdbconn = "Provider=Microsoft.Jet.OLEDB.4.0;Data source=" & mdbconn & ";Jet OLEDB:Database Password=" & INIRead(g_inifile, "ACCESS", "PASSWORD") & ";"
 
         akmconn = "Provider=Microsoft.Jet.OLEDB.4.0;Data source=" & g_akmproshop_db
 

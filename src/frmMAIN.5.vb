@@ -57,7 +57,7 @@ Partial Public Class frmMAIN
 
         ' mdbconn first holds only the file name and is then overwritten with the full connection
         ' string that wraps it.
-        mdbconn = "Provider=Microsoft.Jet.OLEDB.4.0;Data source=" & mdbconn & ";Jet OLEDB:Database Password=YOUR_DB_PASSWORD;"
+        mdbconn = "Provider=Microsoft.Jet.OLEDB.4.0;Data source=" & mdbconn & ";Jet OLEDB:Database Password=" & INIRead(g_inifile, "ACCESS", "PASSWORD") & ";"
 
         If demoversion = True Then
             g_caption = "POS Pro Shop for Windows (Demo) "

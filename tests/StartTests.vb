@@ -5,6 +5,7 @@ Public Class StartTests
     Public Sub StartReachesLoginAndAdminOpensTheMenus()
         Dim main As frmMAIN = StartMain()
         Assert.Equal("ADMIN", g_userid)
+        Assert.EndsWith(";Jet OLEDB:Database Password=" & INIRead(g_inifile, "ACCESS", "PASSWORD") & ";", mdbconn) ' the password is a setting
         Assert.Equal("RDPI", g_accesspriv)
         Assert.True(main.mnuMAINOPTIONS.Enabled)
         Assert.True(main.mnuMAINREPORTS.Visible)
