@@ -35,7 +35,7 @@ Public Module Kit
         g_inifile = dir & "\POSPRO.INI"
         usedb = "ACCESS"
         mdbfile = "PosData.MDB"
-        mdbconn = "Provider=Microsoft.Jet.OLEDB.4.0;Data source=PosData.MDB;Jet OLEDB:Database Password=YOUR_DB_PASSWORD;"
+        mdbconn = "Provider=Microsoft.Jet.OLEDB.4.0;Data source=PosData.MDB;Jet OLEDB:Database Password=" & INIRead(g_inifile, "ACCESS", "PASSWORD") & ";"
         akmconn = "Provider=Microsoft.Jet.OLEDB.4.0;Data source="
         g_akmproshop_db = ""
         Messages.Clear()
